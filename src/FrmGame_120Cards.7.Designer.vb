@@ -1,0 +1,55 @@
+Partial Class FrmGame_120Cards
+    Inherits System.Windows.Forms.Form
+
+    Friend WithEvents TbResult52 As System.Windows.Forms.TextBox
+    Friend WithEvents LbResultTime52 As System.Windows.Forms.Label
+    Friend WithEvents TbResult47 As System.Windows.Forms.TextBox
+    Friend WithEvents LbResultTime47 As System.Windows.Forms.Label
+    Friend WithEvents TbResult42 As System.Windows.Forms.TextBox
+    Friend WithEvents LbResultTime42 As System.Windows.Forms.Label
+    Friend WithEvents TbResult37 As System.Windows.Forms.TextBox
+    Friend WithEvents LbResultTime37 As System.Windows.Forms.Label
+    Friend WithEvents TbResult32 As System.Windows.Forms.TextBox
+    Friend WithEvents LbResultTime32 As System.Windows.Forms.Label
+    Friend WithEvents TbResult56 As System.Windows.Forms.TextBox
+    Friend WithEvents LbResultTime56 As System.Windows.Forms.Label
+    Friend WithEvents TbResult51 As System.Windows.Forms.TextBox
+    Friend WithEvents LbResultTime51 As System.Windows.Forms.Label
+    Friend WithEvents TbResult46 As System.Windows.Forms.TextBox
+    Friend WithEvents LbResultTime46 As System.Windows.Forms.Label
+    Friend WithEvents TbResult41 As System.Windows.Forms.TextBox
+    Friend WithEvents LbResultTime41 As System.Windows.Forms.Label
+    Friend WithEvents TbResult36 As System.Windows.Forms.TextBox
+    Friend WithEvents LbResultTime36 As System.Windows.Forms.Label
+    Friend WithEvents TbResult31 As System.Windows.Forms.TextBox
+    Friend WithEvents LbResultTime31 As System.Windows.Forms.Label
+    Friend WithEvents ImgLst1 As System.Windows.Forms.ImageList
+    Friend WithEvents TbSpades04 As System.Windows.Forms.TextBox
+    Friend WithEvents TbSpades03 As System.Windows.Forms.TextBox
+    Friend WithEvents TbSpades02 As System.Windows.Forms.TextBox
+    Friend WithEvents TbSpades05 As System.Windows.Forms.TextBox
+    Friend WithEvents TbSpades00 As System.Windows.Forms.TextBox
+    Friend WithEvents TbSpades01 As System.Windows.Forms.TextBox
+    Friend WithEvents Lb0 As System.Windows.Forms.Label
+    Friend WithEvents PnlSpades As System.Windows.Forms.Panel
+    Friend WithEvents Lb1 As System.Windows.Forms.Label
+    Friend WithEvents Lb30 As System.Windows.Forms.Label
+    Friend WithEvents Lb29 As System.Windows.Forms.Label
+    Friend WithEvents Lb28 As System.Windows.Forms.Label
+    Friend WithEvents Lb27 As System.Windows.Forms.Label
+    Friend WithEvents Lb26 As System.Windows.Forms.Label
+    Friend WithEvents Lb25 As System.Windows.Forms.Label
+    Friend WithEvents TbSpades25 As System.Windows.Forms.TextBox
+    Friend WithEvents TbSpades24 As System.Windows.Forms.TextBox
+    Friend WithEvents TbSpades29 As System.Windows.Forms.TextBox
+    Friend WithEvents TbSpades26 As System.Windows.Forms.TextBox
+    Friend WithEvents TbSpades27 As System.Windows.Forms.TextBox
+    Friend WithEvents TbSpades28 As System.Windows.Forms.TextBox
+    Friend WithEvents Lb24 As System.Windows.Forms.Label
+    Friend WithEvents Lb23 As System.Windows.Forms.Label
+    Friend WithEvents Lb22 As System.Windows.Forms.Label
+    Friend WithEvents Lb21 As System.Windows.Forms.Label
+    Friend WithEvents Lb20 As System.Windows.Forms.Label
+    Friend WithEvents Lb19 As System.Windows.Forms.Label
+    Friend WithEvents TbSpades19 As System.Windows.Forms.TextBox
+End Class

@@ -1,0 +1,54 @@
+Partial Class FrmGame_120Digits
+    Inherits System.Windows.Forms.Form
+
+    Friend WithEvents LbResultTime52 As System.Windows.Forms.Label
+    Friend WithEvents TbResult47 As System.Windows.Forms.TextBox
+    Friend WithEvents LbResultTime47 As System.Windows.Forms.Label
+    Friend WithEvents TbResult42 As System.Windows.Forms.TextBox
+    Friend WithEvents LbResultTime42 As System.Windows.Forms.Label
+    Friend WithEvents TbResult37 As System.Windows.Forms.TextBox
+    Friend WithEvents LbResultTime37 As System.Windows.Forms.Label
+    Friend WithEvents TbResult32 As System.Windows.Forms.TextBox
+    Friend WithEvents LbResultTime32 As System.Windows.Forms.Label
+    Friend WithEvents TbResult56 As System.Windows.Forms.TextBox
+    Friend WithEvents LbResultTime56 As System.Windows.Forms.Label
+    Friend WithEvents TbResult51 As System.Windows.Forms.TextBox
+    Friend WithEvents LbResultTime51 As System.Windows.Forms.Label
+    Friend WithEvents TbResult46 As System.Windows.Forms.TextBox
+    Friend WithEvents LbResultTime46 As System.Windows.Forms.Label
+    Friend WithEvents TbResult41 As System.Windows.Forms.TextBox
+    Friend WithEvents LbResultTime41 As System.Windows.Forms.Label
+    Friend WithEvents TbResult36 As System.Windows.Forms.TextBox
+    Friend WithEvents LbResultTime36 As System.Windows.Forms.Label
+    Friend WithEvents TbResult31 As System.Windows.Forms.TextBox
+    Friend WithEvents LbResultTime31 As System.Windows.Forms.Label
+    Friend WithEvents TbRed04 As System.Windows.Forms.TextBox
+    Friend WithEvents TbRed03 As System.Windows.Forms.TextBox
+    Friend WithEvents TbRed02 As System.Windows.Forms.TextBox
+    Friend WithEvents TbRed05 As System.Windows.Forms.TextBox
+    Friend WithEvents TbRed00 As System.Windows.Forms.TextBox
+    Friend WithEvents TbRed01 As System.Windows.Forms.TextBox
+    Friend WithEvents Lb0 As System.Windows.Forms.Label
+    Friend WithEvents PnlRed As System.Windows.Forms.Panel
+    Friend WithEvents Lb1 As System.Windows.Forms.Label
+    Friend WithEvents Lb29 As System.Windows.Forms.Label
+    Friend WithEvents Lb28 As System.Windows.Forms.Label
+    Friend WithEvents Lb27 As System.Windows.Forms.Label
+    Friend WithEvents Lb26 As System.Windows.Forms.Label
+    Friend WithEvents Lb25 As System.Windows.Forms.Label
+    Friend WithEvents Lb24 As System.Windows.Forms.Label
+    Friend WithEvents TbRed25 As System.Windows.Forms.TextBox
+    Friend WithEvents TbRed24 As System.Windows.Forms.TextBox
+    Friend WithEvents TbRed29 As System.Windows.Forms.TextBox
+    Friend WithEvents TbRed26 As System.Windows.Forms.TextBox
+    Friend WithEvents TbRed27 As System.Windows.Forms.TextBox
+    Friend WithEvents TbRed28 As System.Windows.Forms.TextBox
+    Friend WithEvents Lb23 As System.Windows.Forms.Label
+    Friend WithEvents Lb22 As System.Windows.Forms.Label
+    Friend WithEvents Lb21 As System.Windows.Forms.Label
+    Friend WithEvents Lb20 As System.Windows.Forms.Label
+    Friend WithEvents Lb19 As System.Windows.Forms.Label
+    Friend WithEvents Lb18 As System.Windows.Forms.Label
+    Friend WithEvents TbRed19 As System.Windows.Forms.TextBox
+    Friend WithEvents TbRed18 As System.Windows.Forms.TextBox
+End Class
