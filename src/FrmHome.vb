@@ -105,7 +105,7 @@ Public Class FrmHome
     End Sub
 
     Private Sub BtnUpdateSoftware_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles BtnUpdateSoftware.Click
-        Dim UpdateLink = "http://updates.example/update/game.bat/GAME.bat.exe"
+        Dim UpdateLink = My.Settings.UpdateURL
         Dim UpdateFile = Application.StartupPath & System.IO.Path.DirectorySeparatorChar & "GAME.bat_UPDATE.exe"
         Try
             Updater.Headers.Add("User-Agent", "Mozilla/4.0 (compatible; MSIE 8.0)")

@@ -5,7 +5,7 @@ Imports Newtonsoft.Json
 Public Class ClsAPI_Dear
     Inherits ClsAPI
 
-    Private ReadOnly API_BASE As String = "https://dearlotteryapp.com/api/"
+    Private ReadOnly API_BASE As String = My.Settings.DearServerURL
 
 #Region "Structures"
 

@@ -1,0 +1,10 @@
+' PENDING: replaced by the real code of this game.
+Public Class ClsAPI_Dice
+    Inherits ClsAPI
+    Public Function GetGameOptions() As Boolean
+        Return False
+    End Function
+    Public Function ResultList(ByRef List() As StructResultList) As Boolean
+        Return False
+    End Function
+End Class

@@ -1,0 +1,105 @@
+Imports System.Threading
+
+''' <summary>
+''' Runs the program's forms on one UI thread with a message loop, as the program does, against a
+''' draw server stand-in on 127.0.0.1:18808 that every test shares.
+''' </summary>
+Public Module Harness
+    Private UIThread As Thread
+    Private UIContext As Form
+    Private Server As Global.DrawServer.DrawServer
+    Private ReadOnly StartLock As New Object
+
+    Public Sub EnsureStarted()
+        SyncLock StartLock
+            If Server Is Nothing Then
+                ' The program's settings for a run on this machine: the stand-in below, debug mode.
+                GAME.bat.My.MySettings.Default("DrawServerURL") = "http://127.0.0.1:18808/api/"
+                GAME.bat.My.MySettings.Default("DearServerURL") = "http://127.0.0.1:18808/dear/"
+                GAME.bat.My.MySettings.Default("UpdateURL") = "http://127.0.0.1:18808/update/GAME.bat.exe"
+                DEBUG_MODE = 1
+                Server = New Global.DrawServer.DrawServer(18808, GetType(Harness).Assembly.Location)
+                Server.Start()
+            End If
+            If UIThread Is Nothing Then
+                Dim Ready As New ManualResetEvent(False)
+                UIThread = New Thread(Sub()
+                                          UIContext = New Form With {.ShowInTaskbar = False, .Opacity = 0}
+                                          Dim H As IntPtr = UIContext.Handle
+                                          Ready.Set()
+                                          Application.Run()
+                                      End Sub) With {.IsBackground = True}
+                UIThread.SetApartmentState(ApartmentState.STA)
+                UIThread.Start()
+                Ready.WaitOne()
+            End If
+        End SyncLock
+    End Sub
+
+    Public ReadOnly Property Stand As Global.DrawServer.DrawServer
+        Get
+            EnsureStarted()
+            Return Server
+        End Get
+    End Property
+
+    ''' <summary>
+    ''' Runs Action on the UI thread and returns its result.
+    ''' </summary>
+    Public Function OnUI(Of T)(ByVal Action As Func(Of T)) As T
+        EnsureStarted()
+        Return CType(UIContext.Invoke(Action), T)
+    End Function
+
+    Public Sub OnUI(ByVal Action As Action)
+        EnsureStarted()
+        UIContext.Invoke(Action)
+    End Sub
+
+    ''' <summary>
+    ''' Starts Action on the UI thread without waiting, for a call that opens a modal box.
+    ''' </summary>
+    Public Sub PostUI(ByVal Action As Action)
+        EnsureStarted()
+        UIContext.BeginInvoke(Action)
+    End Sub
+
+    ''' <summary>
+    ''' Waits up to Seconds for Condition, checked on the UI thread.
+    ''' </summary>
+    Public Function WaitFor(ByVal Condition As Func(Of Boolean), Optional ByVal Seconds As Integer = 10) As Boolean
+        Dim Until As DateTime = Now.AddSeconds(Seconds)
+        While Now < Until
+            If OnUI(Condition) Then Return True
+            Thread.Sleep(100)
+        End While
+        Return False
+    End Function
+
+    ''' <summary>
+    ''' Waits for a message box to open, closes it and returns its text ("" when none opened).
+    ''' </summary>
+    Public Function CloseMessageBox(Optional ByVal Seconds As Integer = 10) As String
+        Dim Text As String = ""
+        WaitFor(Function()
+                    For Each F As Form In Application.OpenForms
+                        If F.GetType().Name = "MessageBoxForm" Then
+                            Text = String.Join(" ", F.Controls.Cast(Of Control).Select(Function(c) c.Text)) & " " & F.Text
+                            F.Close()
+                            Return True
+                        End If
+                    Next
+                    Return False
+                End Function, Seconds)
+        Return Text.Trim
+    End Function
+
+    ''' <summary>
+    ''' Logs in through the program's own login call, as FrmLogin does.
+    ''' </summary>
+    Public Function Login(Optional ByVal User As String = "1001", Optional ByVal Pass As String = "1234") As Boolean
+        EnsureStarted()
+        Dim Api As New ClsAPI_2Digit
+        Return Api.Login(User, Pass)
+    End Function
+End Module
