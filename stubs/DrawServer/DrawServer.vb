@@ -3,7 +3,7 @@
 Imports System.Net
 Imports System.IO
 
-Public Class DrawServer
+Partial Public Class DrawServer
     Private ReadOnly Listener As New HttpListener
     Private ReadOnly UpdateFile As String
     Private ReadOnly Lock As New Object
@@ -215,13 +215,8 @@ Public Class DrawServer
     ''' The calls that are not the draw games' own; Nothing for an unknown one.
     ''' </summary>
     Private Function HandleMore(ByVal Action As String, ByVal Who As Retailer, ByVal Form As Specialized.NameValueCollection) As JObject
-        Return Nothing
-    End Function
-
-    ''' <summary>
-    ''' Dear's calls; Nothing for an unknown one.
-    ''' </summary>
-    Private Function HandleDear(ByVal Name As String, ByVal Form As Specialized.NameValueCollection, ByVal Body As String, ByVal Context As HttpListenerContext) As JObject
-        Return Nothing
+        Dim Answer As JObject = HandleReports(Action, Who, Form)
+        If Answer Is Nothing Then Answer = HandleDJL(Action, Who, Form)
+        Return Answer
     End Function
 End Class

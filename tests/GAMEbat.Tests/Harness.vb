@@ -2,7 +2,7 @@ Imports System.Threading
 
 ''' <summary>
 ''' Runs the program's forms on one UI thread with a message loop, as the program does, against a
-''' draw server stand-in on 127.0.0.1:18808 that every test shares.
+''' draw server stand-in on 127.0.0.1 that every test shares (port 18808, or GAMEBAT_TEST_PORT).
 ''' </summary>
 Public Module Harness
     Private UIThread As Thread
@@ -14,11 +14,12 @@ Public Module Harness
         SyncLock StartLock
             If Server Is Nothing Then
                 ' The program's settings for a run on this machine: the stand-in below, debug mode.
-                GAME.bat.My.MySettings.Default("DrawServerURL") = "http://127.0.0.1:18808/api/"
-                GAME.bat.My.MySettings.Default("DearServerURL") = "http://127.0.0.1:18808/dear/"
-                GAME.bat.My.MySettings.Default("UpdateURL") = "http://127.0.0.1:18808/update/GAME.bat.exe"
+                Dim Port As String = If(Environment.GetEnvironmentVariable("GAMEBAT_TEST_PORT"), "18808")
+                GAME.bat.My.MySettings.Default("DrawServerURL") = "http://127.0.0.1:" & Port & "/api/"
+                GAME.bat.My.MySettings.Default("DearServerURL") = "http://127.0.0.1:" & Port & "/dear/"
+                GAME.bat.My.MySettings.Default("UpdateURL") = "http://127.0.0.1:" & Port & "/update/GAME.bat.exe"
                 DEBUG_MODE = 1
-                Server = New Global.DrawServer.DrawServer(18808, GetType(Harness).Assembly.Location)
+                Server = New Global.DrawServer.DrawServer(CInt(Port), GetType(Harness).Assembly.Location)
                 Server.Start()
             End If
             If UIThread Is Nothing Then
