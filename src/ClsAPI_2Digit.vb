@@ -28,12 +28,17 @@ Public Class ClsAPI_2Digit
         End Try
     End Function
 
+    ''' <summary>
+    ''' Reads the server time, the next draw, the latest drawn slot and the most units one number
+    ''' may take in a draw (max_digits, which the sale checks before it sends).
+    ''' </summary>
     Public Function GetGameOptions() As Boolean
         Dim data As JToken = GetOptions("1")
         If data Is Nothing Then Return False
         Timestamp_2Digit = CULng(data("timestamp"))
         NextDrawTime_2Digit = CLng(data("next_draw"))
         ServerResultsCount_2Digit = CInt(data("results_count"))
+        max_digits = CInt(data("max_digits"))
         Return True
     End Function
 

@@ -233,7 +233,7 @@ Partial Public Class FrmGame_2Digit
         CbDrawTime.Enabled = True
         Prp_CollectedAdvanceDrawTime = True
     End Sub
-    Private Sub CbDrawTime_TextChanged(sender As Object, e As EventArgs) Handles CbDrawTime.TextChanged
+    Private Sub CbDrawTime_TextChanged(sender As Object, e As EventArgs) Handles CbDrawTime.TextChanged, CbDrawTime.SelectedIndexChanged
         ' These strings must match the list items exactly, including the two spaces in "Next  5".
         ' Any other text, such as a single draw time, counts as one draw.
         If CbDrawTime.Text = "Next  5" Then

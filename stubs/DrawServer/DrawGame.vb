@@ -28,6 +28,13 @@ Public MustInherit Class DrawGame
     ''' </summary>
     Public MustOverride Function Win(ByVal Bets As JArray, ByVal Result As JObject) As Double
 
+    ''' <summary>
+    ''' The game's own settings, added to its game_options answer.
+    ''' </summary>
+    Public Overridable Function Options() As JObject
+        Return New JObject
+    End Function
+
     Public Function SlotTime(ByVal Slot As Integer) As DateTime
         Return Today.Add(First).AddMinutes((Slot - 1) * Interval)
     End Function

@@ -145,9 +145,11 @@ Partial Public Class DrawServer
     End Function
 
     Private Function GameOptions(ByVal Who As Retailer, ByVal Game As DrawGame) As JObject
-        Return Ok(New JObject From {
+        Dim Data As New JObject From {
             {"timestamp", UnixNow()}, {"next_draw", Game.NextDrawUnix()}, {"results_count", Math.Max(0, Game.LatestDrawn() - 1)},
-            {"balance", Who.Balance}, {"message", "Welcome " & Who.Name}})
+            {"balance", Who.Balance}, {"message", "Welcome " & Who.Name}}
+        Data.Merge(Game.Options())
+        Return Ok(Data)
     End Function
 
     Private Function Results(ByVal Game As DrawGame) As JObject
