@@ -137,10 +137,10 @@ Partial Public Class FrmGame_2Digit
             If Logout() Then
                 IsLogin = False
                 If GAME_120_CARDS_LOADED Then
-                    My.Forms.FrmGame_120Digits.Prp_StopCurrentTime = True
-                    My.Forms.FrmGame_120Digits.Prp_StopNextDrawLeftTime = True
-                    My.Forms.FrmGame_120Digits.DoUntilProcessGetGameOptions = True
-                    My.Forms.FrmGame_120Digits.Close()
+                    My.Forms.FrmGame_120Cards.Prp_StopCurrentTime = True
+                    My.Forms.FrmGame_120Cards.Prp_StopNextDrawLeftTime = True
+                    My.Forms.FrmGame_120Cards.DoUntilProcessGetGameOptions = True
+                    My.Forms.FrmGame_120Cards.Close()
                 End If
                 If GAME_120_DIGITS_LOADED Then
                     My.Forms.FrmGame_120Digits.Prp_StopCurrentTime = True
