@@ -188,4 +188,83 @@ Public Class ClsAPI
 
 #End Region
 
+#Region "Reports"
+
+    ''' <summary>
+    ''' One ticket of the bet details: its game, draw time, barcode and amount.
+    ''' </summary>
+    Public Structure StructBetDetail
+        Public game As String
+        Public timeslot As String
+        Public barcode As String
+        Public amount As String
+    End Structure
+
+    ''' <summary>
+    ''' One drawn result of a day: its game, draw time and result.
+    ''' </summary>
+    Public Structure StructDayResult
+        Public game As String
+        Public timeslot As String
+        Public result As String
+    End Structure
+
+    ''' <summary>
+    ''' This retailer's tickets for the draws of Day.
+    ''' </summary>
+    Public Function BetDetails(ByVal Day As Date, ByRef List() As StructBetDetail) As Boolean
+        Try
+            Dim data As JToken = CallServer("bet_details", "day=" & Format(Day, "yyyy-MM-dd"))
+            If data Is Nothing Then Return False
+            Dim arr As JArray = data("tickets")
+            Dim Tickets(arr.Count - 1) As StructBetDetail
+            For i As Integer = 0 To arr.Count - 1
+                Tickets(i).game = arr(i).Value(Of String)("game")
+                Tickets(i).timeslot = arr(i).Value(Of String)("timeslot")
+                Tickets(i).barcode = arr(i).Value(Of String)("barcode")
+                Tickets(i).amount = arr(i).Value(Of String)("amount")
+            Next
+            List = Tickets
+            Return True
+        Catch ex As Exception
+            Me.Prp_LastError = "BetDetails failed: " & ex.Message
+            Return False
+        End Try
+    End Function
+
+    ''' <summary>
+    ''' The results drawn on Day, by game and draw time.
+    ''' </summary>
+    Public Function DayResults(ByVal Day As Date, ByRef List() As StructDayResult) As Boolean
+        Try
+            Dim data As JToken = CallServer("day_results", "day=" & Format(Day, "yyyy-MM-dd"))
+            If data Is Nothing Then Return False
+            Dim arr As JArray = data("results")
+            Dim Results(arr.Count - 1) As StructDayResult
+            For i As Integer = 0 To arr.Count - 1
+                Results(i).game = arr(i).Value(Of String)("game")
+                Results(i).timeslot = arr(i).Value(Of String)("timeslot")
+                Results(i).result = arr(i).Value(Of String)("result")
+            Next
+            List = Results
+            Return True
+        Catch ex As Exception
+            Me.Prp_LastError = "DayResults failed: " & ex.Message
+            Return False
+        End Try
+    End Function
+
+    ''' <summary>
+    ''' This retailer's sales and paid claims for the draws of Day.
+    ''' </summary>
+    Public Function Report(ByVal Day As Date, ByRef Sales As Double, ByRef Claims As Double) As Boolean
+        Dim data As JToken = CallServer("report", "day=" & Format(Day, "yyyy-MM-dd"))
+        If data Is Nothing Then Return False
+        Sales = CDbl(data("sales"))
+        Claims = CDbl(data("claims"))
+        Return True
+    End Function
+
+#End Region
+
 End Class
