@@ -3,8 +3,7 @@
 ''' </summary>
 Public Class FrmReport
 
-    Private Sub FrmReport_VisibleChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.VisibleChanged
-        If Not Me.Visible Then Exit Sub
+    Private Sub FrmReport_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
         ' ValueChanged shows the day; it does not fire when the picker already holds today.
         If DtpDay.Value = Today Then ShowDay() Else DtpDay.Value = Today
     End Sub
