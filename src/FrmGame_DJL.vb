@@ -859,7 +859,7 @@ Public Class FrmGame_DJL
         LbCurrentDraw.Text = "Current Draw " & CbDrawTime.Text
     End Sub
 
-    Private Sub CbDrawTime_TextChanged(sender As Object, e As EventArgs) Handles CbDrawTime.TextChanged
+    Private Sub CbDrawTime_TextChanged(sender As Object, e As EventArgs) Handles CbDrawTime.TextChanged, CbDrawTime.SelectedIndexChanged
         If Prp_CollectedAdvanceDrawTime = False Then
             Exit Sub
         End If
@@ -1146,6 +1146,8 @@ Public Class FrmGame_DJL
         Dim timeLeft As TimeSpan = TargetDrawTime - DateTime.Now
         If timeLeft.TotalSeconds <= 0 Then
             LbTimeLeft.Text = "00:00:00"
+            ' The draw's result is fetched and played once its time has passed.
+            If Me.Visible AndAlso New ClsAPI_DJL().ResultList(Prp_ResultLists) Then ShowResultAnimation()
             ' Stopping the timer also stops the 19:45 cutoff check below until StartCountdown runs
             ' again. Within this form, only Load and the draw buttons call StartCountdown.
             TimerTimeLeft.Stop()

@@ -10,4 +10,8 @@ Module ModGlobal_DJL
     Public DJL_sessuserid As String = vbNullString
     Public ResultsCount_DJL As Integer = 0
     Public MRP_DJL As Integer
+    ''' <summary>
+    ''' The barcode of the latest sale, printed on its receipt; the claim takes it.
+    ''' </summary>
+    Public Barcode_DJL As String = ""
 End Module

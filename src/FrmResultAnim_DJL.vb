@@ -1,0 +1,67 @@
+''' <summary>
+''' Flickers random codes and numbers every 100 ms, shows the draw's result from about 9.5 s, holds
+''' it 5 s, then closes.
+''' </summary>
+Public Class FrmResultAnim_DJL
+    Public DrawNumber As String
+    Public DrawTime As DateTime
+    Public DrawBonus As String
+    Private Delegate Sub ShowResultAnimationDelegate(ByVal DrawNumber As String, ByVal DrawBonus As String)
+    Private AnimationTime As Int32 = 0
+
+    Private AnimationThread As Threading.Thread
+
+    Private Sub FrmResultAnim_Load(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.Load
+        Me.Text = Title_DJL
+        If DEBUG_MODE = 0 Then Me.TopMost = True
+
+        LbDrawTime.Text = "Draw Time : " & Format(DrawTime, "hh:mm tt")
+
+        StartProcessShowResultAnimation()
+    End Sub
+
+    Private Sub ProcessShowResultAnimation()
+        Do While AnimationTime < 15000
+            ' Each frame is posted to the UI thread from this worker thread.
+            Me.BeginInvoke(New ShowResultAnimationDelegate(AddressOf ShowResultAnimation), New Object() {DrawNumber, DrawBonus})
+            AnimationTime += 100
+            Threading.Thread.Sleep(100)
+        Loop
+    End Sub
+
+    Private Sub StartProcessShowResultAnimation()
+        AnimationThread = New Threading.Thread(AddressOf ProcessShowResultAnimation)
+        AnimationThread.Start()
+    End Sub
+
+    Public Sub ShowResultAnimation(ByVal DrawNumber As String, ByVal DrawBonus As String)
+        If AnimationTime >= 9500 Then
+            LbDrawNum.Text = DrawNumber
+            LbDrawBonus.Text = DrawBonus
+            Me.Refresh()
+            ' Blocks the UI thread, keeping the result on screen for 5 s before closing.
+            Threading.Thread.Sleep(5000)
+            Try
+                AnimationThread.Abort()
+            Catch ex As Exception
+            End Try
+            Me.Close()
+        Else
+            LbDrawNum.Text = CInt(Math.Floor(Rnd() * 100000)).ToString("00000")
+            LbDrawBonus.Text = "DJ" & Chr(65 + CInt(Math.Floor(Rnd() * 10)))
+            Me.Refresh()
+        End If
+    End Sub
+
+    Private Sub FrmResultAnim_KeyDown(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyEventArgs) Handles MyBase.KeyDown
+        ' Escape ends the animation early.
+        If e.KeyCode = Keys.Escape Then
+            Try
+                AnimationThread.Abort()
+            Catch ex As Exception
+            End Try
+            Me.Close()
+        End If
+    End Sub
+
+End Class
