@@ -616,7 +616,7 @@ Public Class FrmGame_DJL
     ''' Prints the sale receipt with a QR code and always returns True.
     ''' </summary>
     Public Function PrintBuyReceipt(Numbers As String, TotalAmt As Double, drawTimeStamp As String, DrawDate As String, DrawTimeSlot As String, Optional URL As String = Nothing) As Boolean
-        Dim ticketDate
+        Dim ticketDate = Barcode_DJL
         ' The QR code encodes this text block, with each cart entry on its own line.
         Dim value As String = $"ID: {TerminalSessID}" & vbCrLf &
                       $"Date: {DrawDate} Draw: {DrawTimeSlot}" & vbCrLf &

@@ -10,6 +10,10 @@ Partial Public Class DrawServer
         ''' "1", "6" or "8": the key the screen reads the draw's tickets by.
         ''' </summary>
         Public Key As String
+        ''' <summary>
+        ''' "01:00 PM", "06:00 PM" or "08:00 PM"; Time is when it is drawn (today at that hour).
+        ''' </summary>
+        Public Slot As String
         Public Time As DateTime
         ''' <summary>
         ''' Series ("5", "10") → ticket id → {id, ticket: "CODE-series NUMBER", datest, purchasestatus}.
@@ -28,7 +32,7 @@ Partial Public Class DrawServer
     ''' <summary>
     ''' What one ticket wins by rank: 1st code and number, 2nd number, 3rd to 5th its last 4, 3 and 2 digits.
     ''' </summary>
-    Public ReadOnly DJLPrizes() As Double = {50000, 10000, 1000, 100, 20}
+    Public ReadOnly DJLPrizes() As Double = {10000, 1000, 500, 100, 10}
 
     ''' <summary>
     ''' Offers a new day's tickets when the day changes and draws every draw whose time has passed.
@@ -38,7 +42,7 @@ Partial Public Class DrawServer
             DJLDay = Today
             DJLDraws.Clear()
             For Each Hour As Integer In {13, 18, 20}
-                Dim D As New DJLDraw With {.Key = (Hour - 12).ToString, .Time = Today.AddHours(Hour)}
+                Dim D As New DJLDraw With {.Key = (Hour - 12).ToString, .Time = Today.AddHours(Hour), .Slot = Format(Today.AddHours(Hour), "hh:mm tt")}
                 Dim Numbers As New HashSet(Of String)
                 For Each S As String In {"5", "10"}
                     Dim List As New JObject
@@ -102,7 +106,7 @@ Partial Public Class DrawServer
             Case "djl_results"
                 Dim List As New JArray, Count As Integer = 0
                 For i As Integer = 0 To DJLDraws.Count - 1
-                    Dim R As New JObject From {{"timeslot", Format(DJLDraws(i).Time, "hh:mm tt")}}
+                    Dim R As New JObject From {{"timeslot", DJLDraws(i).Slot}}
                     If DJLDraws(i).Result IsNot Nothing Then R.Merge(DJLDraws(i).Result) : Count = i
                     List.Add(R)
                 Next
@@ -131,7 +135,7 @@ Partial Public Class DrawServer
             Sold.Add(T)
             Cost += DJLPrice * CInt(T.Value(Of String)("ticket").Split(" "c, "-"c)(1))
         Next
-        If Draw.Result IsNot Nothing Then Return Fail("Draw " & Format(Draw.Time, "hh:mm tt") & " is closed")
+        If Draw.Result IsNot Nothing Then Return Fail("Draw " & Draw.Slot & " is closed")
         If Cost > Who.Balance Then Return Fail("Insufficient balance")
         Who.Balance -= Cost
         Sold.ForEach(Sub(x) x("purchasestatus") = "PBDS")

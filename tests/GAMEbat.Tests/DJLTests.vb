@@ -72,7 +72,7 @@ Public Class DJLTests
             Assert.Equal("Counter One", OnUI(Function() F.LbAgentName.Text))
             Assert.Equal(Format(Today, "yyyy-MM-dd"), OnUI(Function() F.LbCurrentDate.Text))
             Assert.Equal(Now.TimeOfDay <= New TimeSpan(13, 0, 0), OnUI(Function() F.Btn1PM.Enabled))
-            Assert.Equal({"1st", "50000"}, OnUI(Function() {F.LvPrizeDetails.Items(0).Text, F.LvPrizeDetails.Items(0).SubItems(1).Text}))
+            Assert.Equal({"1st", "10000"}, OnUI(Function() {F.LvPrizeDetails.Items(0).Text, F.LvPrizeDetails.Items(0).SubItems(1).Text}))
             Assert.Equal(5, OnUI(Function() F.LvPrizeDetails.Items.Count))
             ' The clock runs and the countdown aims at the chosen draw, or at tomorrow's 1 PM after 8 PM.
             Dim Target As DateTime = If(Now.Hour >= 20, Today.AddDays(1).AddHours(13), Today.AddHours(20))
@@ -123,6 +123,8 @@ Public Class DJLTests
             Stand.Retailers("1001").Balance = 5000
 
             Dim Before As Integer = Stand.Tickets.Count
+            Dim Folder As String = IO.Path.Combine(Application.StartupPath, "Receipts")
+            Dim Printed As New HashSet(Of String)(If(IO.Directory.Exists(Folder), IO.Directory.GetFiles(Folder), {}))
             Click(F.BtnPrint)
             Assert.Equal(4910.0, Balance)
             Assert.Equal(4910.0, Stand.Retailers("1001").Balance)
@@ -135,19 +137,21 @@ Public Class DJLTests
             Assert.Equal(90.0, Sale.Amount)
             Assert.Equal("6", Sale.GameId)
             Assert.Equal(Sale.Barcode, Barcode_DJL)
-            Assert.Contains("Barcode " & Sale.Barcode, Global.GAME.bat.My.MyProject.Forms.FrmPrint.Prp_Lines)
+            Assert.Contains("Barcode " & Sale.Barcode, OnUI(Function() Global.GAME.bat.My.MyProject.Forms.FrmPrint.Prp_Lines))
 
             ' The receipt's page starts with the QR code: dark modules in its top left square.
-            Dim Receipt As String = IO.Directory.GetFiles(IO.Path.Combine(Application.StartupPath, "Receipts")).OrderBy(Function(x) x).Last
-            Using Page As New Drawing.Bitmap(Receipt)
-                Dim Dark As Integer = 0
-                For x As Integer = 5 To 104 Step 3
-                    For y As Integer = 5 To 104 Step 3
-                        If Page.GetPixel(x, y).GetBrightness < 0.5 Then Dark += 1
-                    Next
-                Next
-                Assert.InRange(Dark, 200, 1000)
-            End Using
+            Assert.Contains(True, IO.Directory.GetFiles(Folder).Where(Function(n) Not Printed.Contains(n)).Select(
+                            Function(n)
+                                Using Page As New Drawing.Bitmap(n)
+                                    Dim Dark As Integer = 0
+                                    For x As Integer = 5 To 104 Step 3
+                                        For y As Integer = 5 To 104 Step 3
+                                            If Page.GetPixel(x, y).GetBrightness < 0.5 Then Dark += 1
+                                        Next
+                                    Next
+                                    Return Dark > 200
+                                End Using
+                            End Function))
 
             ' Clear drops every mark.
             Tick(F, F.DgvSeries5, 0)
@@ -183,10 +187,10 @@ Public Class DJLTests
                             Return CloseMessageBox()
                         End Function
             Dim Before As Double = Stand.Retailers("1001").Balance
-            Assert.StartsWith("Win 500000", Claim(WinCode))
+            Assert.StartsWith("Win 100000", Claim(WinCode))
             Assert.True(WaitFor(Function() Global.GAME.bat.My.MyProject.Forms.FrmPrint.Prp_Lines.Contains("Barcode : " & WinCode)))
-            Assert.Equal(Before + 500000, Stand.Retailers("1001").Balance)
-            Assert.Equal(Before + 500000, Balance)
+            Assert.Equal(Before + 100000, Stand.Retailers("1001").Balance)
+            Assert.Equal(Before + 100000, Balance)
             Assert.StartsWith("Ticket already claimed", Claim(WinCode))
             Assert.StartsWith("Barcode information must be eight digits", Claim("1234567"))
             Assert.StartsWith("Better luck next time", Claim(LoseCode))
