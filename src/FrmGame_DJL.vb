@@ -82,6 +82,7 @@ Public Class FrmGame_DJL
         ' IIf evaluates both arguments, so API.CheckUser runs on every load. The result of the
         ' expression is discarded.
         IIf(DJL_sessuserid = vbNullString, API.CheckUser(), DJL_sessuserid)
+        UpdateLoginInfo() ' Again, with the retailer's name that CheckUser has read.
         LoadTicketsData(API)
 
         API.GetPrizeDetails(Prize_Details)

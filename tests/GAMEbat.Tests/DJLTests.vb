@@ -22,7 +22,7 @@ Public Class DJLTests
     ''' </summary>
     Private Shared Function Open() As FrmGame_DJL
         Assert.True(Login())
-        Assert.NotEqual("", New ClsAPI_DJL().CheckUser())
+        Assert.True(New ClsAPI_DJL().GetTickets(Nothing))
         For Each D As Global.DrawServer.DrawServer.DJLDraw In Stand.DJLDraws
             D.Time = Now.AddHours(1) : D.Result = Nothing
         Next
@@ -60,8 +60,9 @@ Public Class DJLTests
     <Fact>
     Public Sub ScreenShowsAgentPrizesAndTheUnsoldTicketsOfTheChosenDrawWhichTheButtonsSwitchAndSearchFilters()
         Assert.True(Login())
+        RetailerName_DJL = Nothing
         Dim Api As New ClsAPI_DJL
-        Api.CheckUser()
+        Assert.True(Api.GetTickets(Nothing))
         Dim SoldId As String = Unsold("8", "5").Keys.First()
         Assert.True(Api.Sale(SoldId))
         Dim F As FrmGame_DJL = Open()
@@ -218,6 +219,35 @@ Public Class DJLTests
             OnUI(Sub() Anim.GetType().GetMethod("FrmResultAnim_KeyDown", Flags).Invoke(Anim, {Anim, New KeyEventArgs(Keys.Escape)}))
         Finally
             Close(F)
+        End Try
+    End Sub
+
+    <Fact>
+    Public Sub StartButtonsShowTheGamesOfTheLoginAndDearGoesThroughItsLogin()
+        Dim F As FrmGame_DJL = Open()
+        Try
+            Assert.True(OnUI(Function() F.BtnStart_2Digit.Visible And F.BtnStart_Dice.Visible And F.BtnStart_Dear.Visible))
+            PostUI(Sub() F.BtnStart_Dear.PerformClick())
+            Dim Dear As FrmLogin_Dear = Nothing
+            Assert.True(WaitFor(Function()
+                                    Dear = Application.OpenForms.OfType(Of FrmLogin_Dear).FirstOrDefault
+                                    Return Dear IsNot Nothing
+                                End Function))
+            OnUI(Sub() Dear.BtnCancel.PerformClick())
+            Assert.True(WaitFor(Function() Not Dear.Visible))
+            Assert.True(OnUI(Function() F.Visible And F.Enabled))
+            ' The other game's screen is its own; this one hides and waits.
+            Click(F.BtnStart_Dice)
+            Assert.True(OnUI(Function() Not F.Visible And Not F.Enabled))
+        Finally
+            Close(F)
+            OnUI(Sub()
+                     Dim D As FrmGame_Dice = Global.GAME.bat.My.MyProject.Forms.FrmGame_Dice
+                     D.Prp_StopCurrentTime = True
+                     D.Prp_StopNextDrawLeftTime = True
+                     D.DoUntilProcessGetGameOptions = True
+                     D.Dispose()
+                 End Sub)
         End Try
     End Sub
 
