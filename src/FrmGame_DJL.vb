@@ -82,6 +82,7 @@ Public Class FrmGame_DJL
         ' IIf evaluates both arguments, so API.CheckUser runs on every load. The result of the
         ' expression is discarded.
         IIf(DJL_sessuserid = vbNullString, API.CheckUser(), DJL_sessuserid)
+        UpdateLoginInfo() ' Again, with the retailer's name that CheckUser has read.
         LoadTicketsData(API)
 
         API.GetPrizeDetails(Prize_Details)
@@ -616,7 +617,7 @@ Public Class FrmGame_DJL
     ''' Prints the sale receipt with a QR code and always returns True.
     ''' </summary>
     Public Function PrintBuyReceipt(Numbers As String, TotalAmt As Double, drawTimeStamp As String, DrawDate As String, DrawTimeSlot As String, Optional URL As String = Nothing) As Boolean
-        Dim ticketDate
+        Dim ticketDate = Barcode_DJL
         ' The QR code encodes this text block, with each cart entry on its own line.
         Dim value As String = $"ID: {TerminalSessID}" & vbCrLf &
                       $"Date: {DrawDate} Draw: {DrawTimeSlot}" & vbCrLf &
@@ -859,7 +860,7 @@ Public Class FrmGame_DJL
         LbCurrentDraw.Text = "Current Draw " & CbDrawTime.Text
     End Sub
 
-    Private Sub CbDrawTime_TextChanged(sender As Object, e As EventArgs) Handles CbDrawTime.TextChanged
+    Private Sub CbDrawTime_TextChanged(sender As Object, e As EventArgs) Handles CbDrawTime.TextChanged, CbDrawTime.SelectedIndexChanged
         If Prp_CollectedAdvanceDrawTime = False Then
             Exit Sub
         End If
@@ -1146,6 +1147,8 @@ Public Class FrmGame_DJL
         Dim timeLeft As TimeSpan = TargetDrawTime - DateTime.Now
         If timeLeft.TotalSeconds <= 0 Then
             LbTimeLeft.Text = "00:00:00"
+            ' The draw's result is fetched and played once its time has passed.
+            If Me.Visible AndAlso New ClsAPI_DJL().ResultList(Prp_ResultLists) Then ShowResultAnimation()
             ' Stopping the timer also stops the 19:45 cutoff check below until StartCountdown runs
             ' again. Within this form, only Load and the draw buttons call StartCountdown.
             TimerTimeLeft.Stop()
