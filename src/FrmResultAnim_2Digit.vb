@@ -52,6 +52,8 @@ Public Class FrmResultAnim_2Digit
 
     Private Delegate Sub ShowResultAnimationDelegate(ByVal DrawNumber As Integer, ByVal DoubleResult As String, ByVal ThirdResult As String, ByVal FourthResult As String, ByVal DrawTime As Date, ByVal DrawBonus As Integer)
     Public Sub ShowResultAnimation(ByVal DrawNumber As Integer, ByVal DoubleResult As String, ByVal ThirdResult As String, ByVal FourthResult As String, ByVal DrawTime As Date, ByVal DrawBonus As Integer)
+        ' Ticks still queued when the screen closed (Mono runs them) must not hold it again.
+        If IsDisposed Then Exit Sub
         Me.Refresh()
 
         If Val(LbDrawNum.Text) >= 99 Then

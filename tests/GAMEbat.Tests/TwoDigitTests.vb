@@ -303,8 +303,9 @@ Public Class TwoDigitTests
                                     Return Anim IsNot Nothing
                                 End Function))
             Assert.Equal(77, Anim.DrawNumber)
-            OnUI(Sub() Raise(Anim, "OnKeyDown", New KeyEventArgs(Keys.Escape)))
-            Assert.True(WaitFor(Function() Anim.IsDisposed))
+            ' It holds the result, closes by itself and leaves the screen free.
+            Assert.True(WaitFor(Function() Anim.IsDisposed, 25))
+            Assert.True(F.BeginInvoke(New Action(Sub() Application.DoEvents())).AsyncWaitHandle.WaitOne(2000))
             ' Ticked: the next draw comes in by the screen's own polling, without the animation.
             OnUI(Sub() F.CkbNoAnimation.Checked = True)
             SetDraw(Latest + 2, "78")
