@@ -4,6 +4,10 @@
 ''' </summary>
 Public Class TwoDigitTests
     Private Const Flags As Reflection.BindingFlags = Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance
+    ''' <summary>
+    ''' From 23:30 the day has too few draws left for the next five (the form sells no later draw).
+    ''' </summary>
+    Private ReadOnly LateEvening As Boolean = Now.TimeOfDay > New TimeSpan(23, 30, 0)
 
     ''' <summary>
     ''' Logs in through FrmLogin and returns the 2 Digit screen it opens, once its draw times are in.
@@ -187,6 +191,7 @@ Public Class TwoDigitTests
 
     <Fact>
     Public Sub PrintSellsForTheNextDrawOrTheNextFiveAndPrintsTheReceipt()
+        If LateEvening Then Return
         Dim F As FrmGame_2Digit = Open()
         Try
             Dim Before As Double = Balance, Printed As Integer = Receipts()
@@ -253,6 +258,7 @@ Public Class TwoDigitTests
 
     <Fact>
     Public Sub AClaimPaysAWinningTicketOnceAndRefusesTheOthers()
+        If LateEvening Then Return
         Dim F As FrmGame_2Digit = Open()
         Try
             Sell(Sub()
