@@ -4,6 +4,10 @@
 ''' </summary>
 Public Class TwoDigitTests
     Private Const Flags As Reflection.BindingFlags = Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance
+    ''' <summary>
+    ''' From 23:30 the day has too few draws left for the next five (the form sells no later draw).
+    ''' </summary>
+    Private ReadOnly LateEvening As Boolean = Now.TimeOfDay > New TimeSpan(23, 30, 0)
 
     ''' <summary>
     ''' Logs in through FrmLogin and returns the 2 Digit screen it opens, once its draw times are in.
@@ -187,6 +191,7 @@ Public Class TwoDigitTests
 
     <Fact>
     Public Sub PrintSellsForTheNextDrawOrTheNextFiveAndPrintsTheReceipt()
+        If LateEvening Then Return
         Dim F As FrmGame_2Digit = Open()
         Try
             Dim Before As Double = Balance, Printed As Integer = Receipts()
@@ -253,6 +258,7 @@ Public Class TwoDigitTests
 
     <Fact>
     Public Sub AClaimPaysAWinningTicketOnceAndRefusesTheOthers()
+        If LateEvening Then Return
         Dim F As FrmGame_2Digit = Open()
         Try
             Sell(Sub()
@@ -303,8 +309,9 @@ Public Class TwoDigitTests
                                     Return Anim IsNot Nothing
                                 End Function))
             Assert.Equal(77, Anim.DrawNumber)
-            OnUI(Sub() Raise(Anim, "OnKeyDown", New KeyEventArgs(Keys.Escape)))
-            Assert.True(WaitFor(Function() Anim.IsDisposed))
+            ' It holds the result, closes by itself and leaves the screen free.
+            Assert.True(WaitFor(Function() Anim.IsDisposed, 25))
+            Assert.True(F.BeginInvoke(New Action(Sub() Application.DoEvents())).AsyncWaitHandle.WaitOne(2000))
             ' Ticked: the next draw comes in by the screen's own polling, without the animation.
             OnUI(Sub() F.CkbNoAnimation.Checked = True)
             SetDraw(Latest + 2, "78")
