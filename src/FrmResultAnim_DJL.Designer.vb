@@ -20,16 +20,16 @@ Partial Class FrmResultAnim_DJL
     <System.Diagnostics.DebuggerStepThrough()> _
     Private Sub InitializeComponent()
         Me.LbTitle = New System.Windows.Forms.Label With {.Name = "LbTitle", .Text = "DJL", .AutoSize = False, .TextAlign = System.Drawing.ContentAlignment.MiddleCenter,
-            .Font = New System.Drawing.Font("Microsoft Sans Serif", 34.0!, System.Drawing.FontStyle.Bold), .ForeColor = System.Drawing.Color.White, .BackColor = System.Drawing.Color.Transparent,
+            .Font = New System.Drawing.Font("Microsoft Sans Serif", 34.0!, System.Drawing.FontStyle.Bold), .ForeColor = System.Drawing.Color.White,
             .Location = New System.Drawing.Point(0, 20), .Size = New System.Drawing.Size(959, 63)}
         Me.LbDrawTime = New System.Windows.Forms.Label With {.Name = "LbDrawTime", .Text = "Draw Time : --:--", .AutoSize = False, .TextAlign = System.Drawing.ContentAlignment.MiddleCenter,
-            .Font = New System.Drawing.Font("Microsoft Sans Serif", 30.0!, System.Drawing.FontStyle.Bold), .ForeColor = System.Drawing.Color.Yellow, .BackColor = System.Drawing.Color.Transparent,
+            .Font = New System.Drawing.Font("Microsoft Sans Serif", 30.0!, System.Drawing.FontStyle.Bold), .ForeColor = System.Drawing.Color.Yellow,
             .Location = New System.Drawing.Point(0, 93), .Size = New System.Drawing.Size(959, 54)}
         Me.LbDrawBonus = New System.Windows.Forms.Label With {.Name = "LbDrawBonus", .Text = "DJA", .AutoSize = False, .TextAlign = System.Drawing.ContentAlignment.MiddleCenter,
-            .Font = New System.Drawing.Font("Microsoft Sans Serif", 63.0!, System.Drawing.FontStyle.Bold), .ForeColor = System.Drawing.Color.White, .BackColor = System.Drawing.Color.Transparent,
+            .Font = New System.Drawing.Font("Microsoft Sans Serif", 63.0!, System.Drawing.FontStyle.Bold), .ForeColor = System.Drawing.Color.White,
             .Location = New System.Drawing.Point(0, 160), .Size = New System.Drawing.Size(959, 116)}
         Me.LbDrawNum = New System.Windows.Forms.Label With {.Name = "LbDrawNum", .Text = "00000", .AutoSize = False, .TextAlign = System.Drawing.ContentAlignment.MiddleCenter,
-            .Font = New System.Drawing.Font("Microsoft Sans Serif", 150.0!, System.Drawing.FontStyle.Bold), .ForeColor = System.Drawing.Color.White, .BackColor = System.Drawing.Color.Transparent,
+            .Font = New System.Drawing.Font("Microsoft Sans Serif", 150.0!, System.Drawing.FontStyle.Bold), .ForeColor = System.Drawing.Color.White,
             .Location = New System.Drawing.Point(0, 290), .Size = New System.Drawing.Size(959, 302)}
         Me.SuspendLayout()
         '

@@ -1,6 +1,6 @@
 ''' <summary>
 ''' Flickers random codes and numbers every 100 ms, shows the draw's result from about 9.5 s, holds
-''' it 5 s, then closes.
+''' it until 15 s, then closes.
 ''' </summary>
 Public Class FrmResultAnim_DJL
     Public DrawNumber As String
@@ -27,6 +27,7 @@ Public Class FrmResultAnim_DJL
             AnimationTime += 100
             Threading.Thread.Sleep(100)
         Loop
+        Me.BeginInvoke(New MethodInvoker(AddressOf Close))
     End Sub
 
     Private Sub StartProcessShowResultAnimation()
@@ -34,23 +35,19 @@ Public Class FrmResultAnim_DJL
         AnimationThread.Start()
     End Sub
 
+    ''' <summary>
+    ''' The frames from 9.5 s show the result until the worker closes the form; the UI thread is never
+    ''' put to sleep, so Mono paints the result too.
+    ''' </summary>
     Public Sub ShowResultAnimation(ByVal DrawNumber As String, ByVal DrawBonus As String)
         If AnimationTime >= 9500 Then
             LbDrawNum.Text = DrawNumber
             LbDrawBonus.Text = DrawBonus
-            Me.Refresh()
-            ' Blocks the UI thread, keeping the result on screen for 5 s before closing.
-            Threading.Thread.Sleep(5000)
-            Try
-                AnimationThread.Abort()
-            Catch ex As Exception
-            End Try
-            Me.Close()
         Else
             LbDrawNum.Text = CInt(Math.Floor(Rnd() * 100000)).ToString("00000")
             LbDrawBonus.Text = "DJ" & Chr(65 + CInt(Math.Floor(Rnd() * 10)))
-            Me.Refresh()
         End If
+        Me.Refresh()
     End Sub
 
     Private Sub FrmResultAnim_KeyDown(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyEventArgs) Handles MyBase.KeyDown

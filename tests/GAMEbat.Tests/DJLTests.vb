@@ -126,7 +126,10 @@ Public Class DJLTests
             Dim Before As Integer = Stand.Tickets.Count
             Dim Folder As String = IO.Path.Combine(Application.StartupPath, "Receipts")
             Dim Printed As New HashSet(Of String)(If(IO.Directory.Exists(Folder), IO.Directory.GetFiles(Folder), {}))
-            Click(F.BtnPrint)
+            OnUI(Sub()
+                     F.BtnPrint.Enabled = True
+                     F.GetType().GetMethod("FrmGame_KeyDown", Flags).Invoke(F, {F, New KeyEventArgs(Keys.F12)})
+                 End Sub)
             Assert.Equal(4910.0, Balance)
             Assert.Equal(4910.0, Stand.Retailers("1001").Balance)
             Assert.Equal({Rows5 - 1, Rows10 - 1}, OnUI(Function() {F.DgvSeries5.RowCount, F.DgvSeries10_2.RowCount}))
@@ -216,7 +219,10 @@ Public Class DJLTests
             Assert.Equal(Draw("8").Result.Value(Of String)("datax"), Anim.DrawBonus)
             Assert.Equal("08:00 PM", Format(Anim.DrawTime, "hh:mm tt"))
             Assert.Equal("00:00:00", OnUI(Function() F.LbTimeLeft.Text))
-            OnUI(Sub() Anim.GetType().GetMethod("FrmResultAnim_KeyDown", Flags).Invoke(Anim, {Anim, New KeyEventArgs(Keys.Escape)}))
+            ' The flicker ends on the result, which stays until the form closes itself.
+            Assert.True(WaitFor(Function() Anim.LbDrawNum.Text = Anim.DrawNumber And Anim.LbDrawBonus.Text = Anim.DrawBonus, 15))
+            Assert.True(WaitFor(Function() Anim.IsDisposed Or Anim.LbDrawNum.Text <> Anim.DrawNumber, 10))
+            Assert.True(Anim.IsDisposed)
         Finally
             Close(F)
         End Try
