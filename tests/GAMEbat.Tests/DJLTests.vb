@@ -109,6 +109,7 @@ Public Class DJLTests
         Try
             Click(F.Btn8PM)
             Dim Rows5 As Integer = OnUI(Function() F.DgvSeries5.RowCount)
+            Dim Shown5 As List(Of String) = Numbers(F.DgvSeries5)
             Dim Rows10 As Integer = OnUI(Function() F.DgvSeries10_2.RowCount)
             Dim Id5 As String = OnUI(Function() F.DgvSeries5(0, 1).Tag.ToString.Split("|")(0))
             Dim Id10 As String = OnUI(Function() F.DgvSeries10_2(0, 0).Tag.ToString.Split("|")(0))
@@ -135,6 +136,10 @@ Public Class DJLTests
             Assert.Equal({Rows5 - 1, Rows10 - 1}, OnUI(Function() {F.DgvSeries5.RowCount, F.DgvSeries10_2.RowCount}))
             Assert.Equal("0", OnUI(Function() F.LbTicket.Text))
             Assert.Empty(Unsold("8", "5").Keys.Where(Function(k) k = Id5))
+            Click(F.Btn6PM)
+            Click(F.Btn8PM)
+            ' A sold ticket stays out of the grid after the draws are switched.
+            Assert.Equal(Shown5.Where(Function(n, i) i <> 1), Numbers(F.DgvSeries5))
             Assert.Empty(Unsold("8", "10").Keys.Where(Function(k) k = Id10))
             Dim Sale As Global.DrawServer.DrawServer.Ticket = Stand.Tickets.Last
             Assert.Equal(Before + 1, Stand.Tickets.Count)
