@@ -268,6 +268,6 @@ Public Class DJLTests
         PostUI(Sub() F.BtnExit.PerformClick())
         Assert.Contains("Do you want exit?", CloseMessageBox())
         Assert.True(WaitFor(Function() F.IsDisposed And Global.GAME.bat.My.MyProject.Forms.FrmLogin.Visible))
-        OnUI(Sub() Global.GAME.bat.My.MyProject.Forms.FrmLogin.Close())
+        OnUI(Sub() Global.GAME.bat.My.MyProject.Forms.FrmLogin.Hide())
     End Sub
 End Class
