@@ -109,6 +109,7 @@ Public Class DJLTests
         Try
             Click(F.Btn8PM)
             Dim Rows5 As Integer = OnUI(Function() F.DgvSeries5.RowCount)
+            Dim Shown5 As List(Of String) = Numbers(F.DgvSeries5)
             Dim Rows10 As Integer = OnUI(Function() F.DgvSeries10_2.RowCount)
             Dim Id5 As String = OnUI(Function() F.DgvSeries5(0, 1).Tag.ToString.Split("|")(0))
             Dim Id10 As String = OnUI(Function() F.DgvSeries10_2(0, 0).Tag.ToString.Split("|")(0))
@@ -126,12 +127,19 @@ Public Class DJLTests
             Dim Before As Integer = Stand.Tickets.Count
             Dim Folder As String = IO.Path.Combine(Application.StartupPath, "Receipts")
             Dim Printed As New HashSet(Of String)(If(IO.Directory.Exists(Folder), IO.Directory.GetFiles(Folder), {}))
-            Click(F.BtnPrint)
+            OnUI(Sub()
+                     F.BtnPrint.Enabled = True
+                     F.GetType().GetMethod("FrmGame_KeyDown", Flags).Invoke(F, {F, New KeyEventArgs(Keys.F12)})
+                 End Sub)
             Assert.Equal(4910.0, Balance)
             Assert.Equal(4910.0, Stand.Retailers("1001").Balance)
             Assert.Equal({Rows5 - 1, Rows10 - 1}, OnUI(Function() {F.DgvSeries5.RowCount, F.DgvSeries10_2.RowCount}))
             Assert.Equal("0", OnUI(Function() F.LbTicket.Text))
             Assert.Empty(Unsold("8", "5").Keys.Where(Function(k) k = Id5))
+            Click(F.Btn6PM)
+            Click(F.Btn8PM)
+            ' A sold ticket stays out of the grid after the draws are switched.
+            Assert.Equal(Shown5.Where(Function(n, i) i <> 1), Numbers(F.DgvSeries5))
             Assert.Empty(Unsold("8", "10").Keys.Where(Function(k) k = Id10))
             Dim Sale As Global.DrawServer.DrawServer.Ticket = Stand.Tickets.Last
             Assert.Equal(Before + 1, Stand.Tickets.Count)
@@ -216,7 +224,10 @@ Public Class DJLTests
             Assert.Equal(Draw("8").Result.Value(Of String)("datax"), Anim.DrawBonus)
             Assert.Equal("08:00 PM", Format(Anim.DrawTime, "hh:mm tt"))
             Assert.Equal("00:00:00", OnUI(Function() F.LbTimeLeft.Text))
-            OnUI(Sub() Anim.GetType().GetMethod("FrmResultAnim_KeyDown", Flags).Invoke(Anim, {Anim, New KeyEventArgs(Keys.Escape)}))
+            ' The flicker ends on the result, which stays until the form closes itself.
+            Assert.True(WaitFor(Function() Anim.LbDrawNum.Text = Anim.DrawNumber And Anim.LbDrawBonus.Text = Anim.DrawBonus, 15))
+            Assert.True(WaitFor(Function() Anim.IsDisposed Or Anim.LbDrawNum.Text <> Anim.DrawNumber, 10))
+            Assert.True(Anim.IsDisposed)
         Finally
             Close(F)
         End Try
@@ -257,6 +268,6 @@ Public Class DJLTests
         PostUI(Sub() F.BtnExit.PerformClick())
         Assert.Contains("Do you want exit?", CloseMessageBox())
         Assert.True(WaitFor(Function() F.IsDisposed And Global.GAME.bat.My.MyProject.Forms.FrmLogin.Visible))
-        OnUI(Sub() Global.GAME.bat.My.MyProject.Forms.FrmLogin.Close())
+        OnUI(Sub() Global.GAME.bat.My.MyProject.Forms.FrmLogin.Hide())
     End Sub
 End Class
