@@ -55,6 +55,8 @@ Public Class FrmGame_Dice
         End If
         ' Stake placed on each symbol chosen by BtnLP_Click.
         MRP_Dice = 10
+        ' The server time, next draw and balance this screen opens with.
+        Call New ClsAPI_Dice().GetGameOptions()
         UpdateLoginInfo()
         ' Set before the countdown thread starts, because that thread measures the seconds to the
         ' next draw against this value.
@@ -91,10 +93,10 @@ Public Class FrmGame_Dice
                 FrmGame_2Digit.Close()
             End If
             If GAME_120_CARDS_LOADED Then
-                FrmGame_120Digits.Prp_StopCurrentTime = True
-                FrmGame_120Digits.Prp_StopNextDrawLeftTime = True
-                FrmGame_120Digits.DoUntilProcessGetGameOptions = True
-                FrmGame_120Digits.Close()
+                FrmGame_120Cards.Prp_StopCurrentTime = True
+                FrmGame_120Cards.Prp_StopNextDrawLeftTime = True
+                FrmGame_120Cards.DoUntilProcessGetGameOptions = True
+                FrmGame_120Cards.Close()
             End If
             If GAME_120_DIGITS_LOADED Then
                 FrmGame_120Digits.Prp_StopCurrentTime = True
@@ -844,7 +846,7 @@ Public Class FrmGame_Dice
             End If
             Dim ClsAPI As New ClsAPI_Dice
             Dim guid As String = Nothing, WinAmount As String = Nothing, SerialNumber As String = Nothing
-            If Not ClsAPI.Claim(T.Text, "1", SerialNumber) Then
+            If Not ClsAPI.Claim(T.Text, "5", SerialNumber) Then
                 MsgBox(ClsAPI.GetLastError, vbExclamation)
                 Exit Sub
             Else

@@ -31,13 +31,18 @@ Public Class FrmPrint
             ' With no printer installed the pages are rendered without one and kept as PNG
             ' files in the Receipts folder beside the program.
             If PrinterSettings.InstalledPrinters.Count = 0 Then
-                Dim Preview As New PreviewPrintController
-                PrintDocument1.PrintController = Preview
-                PrintDocument1.Print()
+                ' (Mono's PreviewPrintController refuses to run with no printer, so each page is
+                ' drawn on an A4 bitmap here.)
                 IO.Directory.CreateDirectory(IO.Path.Combine(Application.StartupPath, "Receipts"))
-                For Each Page As PreviewPageInfo In Preview.GetPreviewPageInfo()
-                    Page.Image.Save(IO.Path.Combine(Application.StartupPath, "Receipts", Format(Now, "yyyyMMdd_HHmmss_fff") & ".png"), Imaging.ImageFormat.Png)
-                Next
+                Dim Args As PrintPageEventArgs
+                Do
+                    Dim Page As New Bitmap(827, 1169)
+                    Dim G As Graphics = Graphics.FromImage(Page)
+                    G.Clear(Color.White)
+                    Args = New PrintPageEventArgs(G, New Rectangle(100, 100, 627, 969), New Rectangle(0, 0, 827, 1169), Nothing)
+                    PrintDocument1_PrintPage(PrintDocument1, Args)
+                    Page.Save(IO.Path.Combine(Application.StartupPath, "Receipts", Format(Now, "yyyyMMdd_HHmmss_fff") & ".png"), Imaging.ImageFormat.Png)
+                Loop While Args.HasMorePages
             Else
                 PrintDocument1.PrintController = New StandardPrintController
                 PrintDocument1.Print()

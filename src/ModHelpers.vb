@@ -53,9 +53,11 @@ Module ModHelpers
 
     ''' <summary>
     ''' Draws the images side by side, Spacing apart, on BackColor, each in a Size square. With
-    ''' Resize they are scaled to the square, else drawn at their own size.
+    ''' Resize they are scaled to the square, else drawn at their own size (the square grows to the
+    ''' largest image).
     ''' </summary>
     Public Function MergeImages(ByVal Images() As Image, ByVal Size As Integer, ByVal BackColor As Color, ByVal Spacing As Integer, ByVal Resize As Boolean) As Image
+        If Not Resize Then Size = Math.Max(Size, Images.Max(Function(i) If(i Is Nothing, 0, Math.Max(i.Width, i.Height))))
         Dim Result As New Bitmap(Math.Max(1, Images.Length * (Size + Spacing) - Spacing), Size)
         Using G As Graphics = Graphics.FromImage(Result)
             G.Clear(BackColor)
