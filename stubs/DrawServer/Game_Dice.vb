@@ -29,7 +29,7 @@ Public Class Game_Dice
         Dim S(5) As Double
         For Each Part As String In (Bet.Value(Of String)("dice_bet") & "").Split(","c)
             Dim KV() As String = Part.Split(":"c)
-            If KV.Length = 2 AndAlso Symbols.Contains(KV(0)) AndAlso KV(0) <> "" Then S(Symbols.IndexOf(KV(0))) += Val(KV(1)) * Val(Bet.Value(Of String)("value"))
+            If KV.Length = 2 AndAlso KV(0).Length = 1 AndAlso Symbols.Contains(KV(0)) Then S(Symbols.IndexOf(KV(0))) += Val(KV(1)) * Val(Bet.Value(Of String)("value"))
         Next
         Return S
     End Function

@@ -36,6 +36,14 @@ Public Class DiceTests
         Return Enumerable.Range(1, Stood.Count).First(Function(s) Stood.SlotTime(s) > Now And Not Stood.Drawn(s))
     End Function
 
+    ''' <summary>
+    ''' Lets a real draw less than 20 s away pass first, so the next draw stays put during a test.
+    ''' </summary>
+    Private Shared Sub ClearOfDraw()
+        Dim Wait As Double = (Stood.SlotTime(NextSlot()) - Now).TotalSeconds
+        If Wait < 20 Then Thread.Sleep(CInt(Wait * 1000) + 2000)
+    End Sub
+
     Private Shared Sub Draw(ByVal Slot As Integer, ByVal Faces As String)
         Slots()(Slot) = New JObject From {{"datanumber", Faces}, {"datax", "1"}}
     End Sub
@@ -44,6 +52,7 @@ Public Class DiceTests
     ''' Runs Body, then puts the stand-in's draws back as they were.
     ''' </summary>
     Private Shared Sub KeepDraws(ByVal Body As Action)
+        ClearOfDraw()
         Dim S() As JObject = Slots(), Saved() As JObject = CType(S.Clone(), JObject())
         Try
             Body()
@@ -65,6 +74,7 @@ Public Class DiceTests
     End Sub
 
     Private Shared Sub OpenDice(Optional ByVal Rows As Integer = 0)
+        If Rows < 0 Then ClearOfDraw()
         Assert.True(Login())
         OnUI(Sub()
                  Dice.Show()
@@ -96,7 +106,7 @@ Public Class DiceTests
 
     Private Shared Function Buy() As String
         Raise(Dice, "OnKeyDown", New KeyEventArgs(Keys.F12), True)
-        Return CloseMessageBox(3)
+        Return CloseMessageBox(2)
     End Function
 
     Private Shared Function ClaimCode(ByVal Code As String) As String
@@ -279,14 +289,15 @@ Public Class DiceTests
         OnUI(Sub() Dice.BtnStart_Dice.PerformClick())
         Assert.True(OnUI(Function() Dice.Visible And Dice.Enabled))
         ' 120 Cards counts as open: Exit must stop its loops too.
-        Dim Cards As FrmGame_120Cards = OnUI(Function() GAME.bat.My.MyProject.Forms.FrmGame_120Cards)
+        Dim D As FrmGame_Dice = Dice, Cards As FrmGame_120Cards = OnUI(Function() GAME.bat.My.MyProject.Forms.FrmGame_120Cards)
         GAME_120_CARDS_LOADED = True
         IsLogin = True
         Try
-            Raise(Dice.PbExit, "OnClick", EventArgs.Empty, True)
+            Raise(D.PbExit, "OnClick", EventArgs.Empty, True)
             Assert.Contains("Do you want exit?", CloseMessageBox())
-            Assert.True(WaitFor(Function() Dice.IsDisposed Or Not Dice.Visible))
+            Assert.True(WaitFor(Function() D.IsDisposed))
             Assert.False(IsLogin)
+            Assert.True(D.Prp_StopCurrentTime And D.Prp_StopNextDrawLeftTime And D.DoUntilProcessGetGameOptions)
             Assert.True(Cards.Prp_StopCurrentTime And Cards.DoUntilProcessGetGameOptions)
         Finally
             GAME_120_CARDS_LOADED = False
