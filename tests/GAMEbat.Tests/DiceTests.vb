@@ -11,7 +11,7 @@ Public Class DiceTests
 
     Private Shared ReadOnly Property Dice As FrmGame_Dice
         Get
-            Return OnUI(Function() GAME.bat.My.MyProject.Forms.FrmGame_Dice)
+            Return OnUI(Function() Forms().FrmGame_Dice)
         End Get
     End Property
 
@@ -113,7 +113,7 @@ Public Class DiceTests
     End Sub
 
     Private Shared Function Printed() As String()
-        Return OnUI(Function() GAME.bat.My.MyProject.Forms.FrmPrint.Prp_Lines)
+        Return OnUI(Function() Forms().FrmPrint.Prp_Lines)
     End Function
 
     Private Shared Function Stake(ByVal Box As TextBox, ByVal Value As String) As String
@@ -279,7 +279,7 @@ Public Class DiceTests
                        OnUI(Sub() Dice.BtnStart_Dice.PerformClick())
                        Assert.True(OnUI(Function() Dice.Visible And Dice.Enabled))
                        ' 120 Cards counts as open: Exit must stop its loops too.
-                       Dim D As FrmGame_Dice = Dice, Cards As FrmGame_120Cards = OnUI(Function() GAME.bat.My.MyProject.Forms.FrmGame_120Cards)
+                       Dim D As FrmGame_Dice = Dice, Cards As FrmGame_120Cards = OnUI(Function() Forms().FrmGame_120Cards)
                        GAME_120_CARDS_LOADED = True
                        IsLogin = True
                        Try
