@@ -37,10 +37,11 @@ Public Class FrmPrint
                 Dim Args As PrintPageEventArgs
                 Do
                     Dim Page As New Bitmap(827, 1169)
-                    Dim G As Graphics = Graphics.FromImage(Page)
-                    G.Clear(Color.White)
-                    Args = New PrintPageEventArgs(G, New Rectangle(100, 100, 627, 969), New Rectangle(0, 0, 827, 1169), Nothing)
-                    PrintDocument1_PrintPage(PrintDocument1, Args)
+                    Using G As Graphics = Graphics.FromImage(Page)
+                        G.Clear(Color.White)
+                        Args = New PrintPageEventArgs(G, New Rectangle(100, 100, 627, 969), New Rectangle(0, 0, 827, 1169), Nothing)
+                        PrintDocument1_PrintPage(PrintDocument1, Args)
+                    End Using
                     Page.Save(IO.Path.Combine(Application.StartupPath, "Receipts", Format(Now, "yyyyMMdd_HHmmss_fff") & ".png"), Imaging.ImageFormat.Png)
                 Loop While Args.HasMorePages
             Else
