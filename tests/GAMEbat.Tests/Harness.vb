@@ -2,6 +2,7 @@ Imports System.Threading
 
 ' The program's state is process-wide (ModGlobal), so the tests run one at a time.
 <Assembly: CollectionBehavior(DisableTestParallelization:=True)>
+<Assembly: CloseFormsAfterTest>
 
 ''' <summary>
 ''' Runs the program's forms on one UI thread with a message loop, as the program does, against a
@@ -54,6 +55,29 @@ Public Module Harness
     Friend Function Forms() As GAME.bat.My.MyProject.MyForms
         Return GAME.bat.My.MyProject.Forms
     End Function
+
+    ''' <summary>
+    ''' Stops and disposes every form a test left open (their loops end on their stop flags) and
+    ''' waits for their threads, so that the next test sees none of their windows or messages.
+    ''' </summary>
+    Public Sub CloseForms()
+        If UIThread Is Nothing OrElse Not UIThread.IsAlive Then Return
+        For Pass As Integer = 1 To 2
+            OnUI(Sub()
+                     For Each F As Form In Application.OpenForms.Cast(Of Form).ToList()
+                         If F Is UIContext Then Continue For
+                         For Each Flag As String In {"Prp_StopNextDrawLeftTime", "Prp_StopCurrentTime", "DoUntilProcessGetGameOptions"}
+                             If F.GetType().GetField(Flag) IsNot Nothing Then F.GetType().GetField(Flag).SetValue(F, True)
+                         Next
+                         F.Dispose()
+                     Next
+                 End Sub)
+            Thread.Sleep(1200)
+        Next
+        GAME_2DIGIT_LOADED = False : GAME_120_CARDS_LOADED = False : GAME_120_DIGITS_LOADED = False
+        GAME_PICK3_LOADED = False : GAME_DICE_LOADED = False : GAME_DJL_LOADED = False : GAME_DEAR_LOADED = False
+        IsLogin = False
+    End Sub
 
     Public ReadOnly Property Stand As Global.DrawServer.DrawServer
         Get
@@ -124,3 +148,15 @@ Public Module Harness
         Return Api.Login(User, Pass)
     End Function
 End Module
+
+''' <summary>
+''' Runs Harness.CloseForms after every test.
+''' </summary>
+<AttributeUsage(AttributeTargets.Assembly Or AttributeTargets.Class Or AttributeTargets.Method)>
+Public Class CloseFormsAfterTestAttribute
+    Inherits Xunit.Sdk.BeforeAfterTestAttribute
+
+    Public Overrides Sub After(ByVal methodUnderTest As Reflection.MethodInfo)
+        CloseForms()
+    End Sub
+End Class
