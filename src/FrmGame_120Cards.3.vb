@@ -37,6 +37,8 @@ Partial Public Class FrmGame_120Cards
             Me.FormBorderStyle = Windows.Forms.FormBorderStyle.None
         End If
         MRP_120Cards = 1
+        ' The name and server time shown at once come from this game's options.
+        Call (New ClsAPI_120Cards).GetGameOptions()
         UpdateLoginInfo()
 
         ' The clock is seeded from the server timestamp before the time and result processes
