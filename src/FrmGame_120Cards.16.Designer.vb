@@ -40,7 +40,7 @@ Partial Class FrmGame_120Cards
         Me.LbAgentName = New Label With {.Name = "LbAgentName", .Bounds = New Rectangle(108, 24, 162, 18), .Font = Bold}
         Me.LbPhone = New Label With {.Name = "LbPhone", .Bounds = New Rectangle(108, 44, 162, 16), .ForeColor = Color.Blue, .Cursor = Cursors.Hand}
         Me.LbDrawTimeLabel = New Label With {.Name = "LbDrawTimeLabel", .Text = "Draw Time", .Bounds = New Rectangle(275, 4, 95, 18), .Font = Bold}
-        Me.CbDrawTime = New ComboBox With {.Name = "CbDrawTime", .Bounds = New Rectangle(275, 26, 95, 21), .DropDownStyle = ComboBoxStyle.DropDownList, .Enabled = False}
+        Me.CbDrawTime = New ComboBox With {.Name = "CbDrawTime", .Bounds = New Rectangle(275, 26, 95, 21), .Enabled = False}
         Me.LbTimeLeftLabel = New Label With {.Name = "LbTimeLeftLabel", .Text = "Time Left", .Bounds = New Rectangle(380, 4, 100, 18), .Font = Bold}
         Me.LbTimeLeft = New Label With {.Name = "LbTimeLeft", .Text = "00:00:00", .Bounds = New Rectangle(380, 24, 100, 28), .Font = Big, .ForeColor = Color.Red}
         Me.LbTime = New Label With {.Name = "LbTime", .Bounds = New Rectangle(485, 24, 145, 28), .Font = Big}

@@ -52,6 +52,8 @@ Public Class FrmResultAnim_120Cards
     End Sub
 
     Public Sub ShowResultAnimation(DrawNumber As Integer, DrawCard As String, DrawTime As DateTime, DrawBonus As Integer)
+        ' Frames still queued when the form has closed are dropped (Mono runs them after Close).
+        If IsDisposed Then Exit Sub
 
         Refresh()
 
