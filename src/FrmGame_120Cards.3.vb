@@ -83,12 +83,14 @@ Partial Public Class FrmGame_120Cards
         If IsLogin = True Then
             If Logout() Then
                 ' Other game forms are closed only after a successful logout. Their loops are
-                ' stopped before each Close.
+                ' stopped before each Close, and each is enabled first: a form its start button
+                ' left disabled ignores Close under Mono.
                 IsLogin = False
                 If GAME_2DIGIT_LOADED = True Then
                     My.Forms.FrmGame_2Digit.Prp_StopCurrentTime = True
                     My.Forms.FrmGame_2Digit.Prp_StopNextDrawLeftTime = True
                     My.Forms.FrmGame_2Digit.DoUntilProcessGetGameOptions = True
+                    My.Forms.FrmGame_2Digit.Enabled = True
                     My.Forms.FrmGame_2Digit.Close()
 
                 End If
@@ -96,6 +98,7 @@ Partial Public Class FrmGame_120Cards
                     My.Forms.FrmGame_120Digits.Prp_StopCurrentTime = True
                     My.Forms.FrmGame_120Digits.Prp_StopNextDrawLeftTime = True
                     My.Forms.FrmGame_120Digits.DoUntilProcessGetGameOptions = True
+                    My.Forms.FrmGame_120Digits.Enabled = True
                     My.Forms.FrmGame_120Digits.Close()
 
                 End If
@@ -103,6 +106,7 @@ Partial Public Class FrmGame_120Cards
                     My.Forms.FrmGame_Pick3.Prp_StopCurrentTime = True
                     My.Forms.FrmGame_Pick3.Prp_StopNextDrawLeftTime = True
                     My.Forms.FrmGame_Pick3.DoUntilProcessGetGameOptions = True
+                    My.Forms.FrmGame_Pick3.Enabled = True
                     My.Forms.FrmGame_Pick3.Close()
 
                 End If
@@ -110,6 +114,7 @@ Partial Public Class FrmGame_120Cards
                     My.Forms.FrmGame_Dice.Prp_StopCurrentTime = True
                     My.Forms.FrmGame_Dice.Prp_StopNextDrawLeftTime = True
                     My.Forms.FrmGame_Dice.DoUntilProcessGetGameOptions = True
+                    My.Forms.FrmGame_Dice.Enabled = True
                     My.Forms.FrmGame_Dice.Close()
 
                 End If

@@ -311,13 +311,22 @@ Public Class Cards120Tests
     End Sub
 
     <Fact>
-    Public Sub ExitReturnsToTheLoginScreenAndStopsTheScreensLoops()
+    Public Sub StartButtonsSwitchGameAndExitClosesEveryScreenAndReturnsToLogin()
         Open()
         Dim Form As FrmGame_120Cards = OnUI(Function() Frm())
+        Dim Dice As Form = Nothing
+        OnUI(Sub()
+                 C(Of Button)("BtnStart_Dice").PerformClick()
+                 Dice = Global.GAME.bat.My.MyProject.Forms.FrmGame_Dice
+                 Assert.True(Dice.Visible And Not Form.Visible)
+                 CType(Dice.Controls.Find("BtnStart_120Cards", True)(0), Button).PerformClick()
+                 Assert.True(Form.Visible And Form.Enabled And Not Dice.Visible)
+             End Sub)
         PostUI(Sub() Key(Form, "OnKeyDown", New KeyEventArgs(Keys.X)))
         Assert.Contains("Do you want exit?", Box())
         Threading.Thread.Sleep(1500)
-        Assert.True(Form.IsDisposed And Form.Prp_StopCurrentTime And Form.Prp_StopNextDrawLeftTime And Form.DoUntilProcessGetGameOptions)
+        Assert.True(Form.IsDisposed And Dice.IsDisposed)
+        Assert.True(Form.Prp_StopCurrentTime And Form.Prp_StopNextDrawLeftTime And Form.DoUntilProcessGetGameOptions)
         Assert.False(IsLogin)
         Assert.True(OnUI(Function() Global.GAME.bat.My.MyProject.Forms.FrmLogin.Visible))
         OnUI(Sub() Global.GAME.bat.My.MyProject.Forms.FrmLogin.Hide())
