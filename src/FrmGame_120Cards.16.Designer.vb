@@ -97,9 +97,9 @@ Partial Class FrmGame_120Cards
         For n As Integer = 1 To 150
             Dim X As Integer = ((n - 1) Mod 5) * 72, Y As Integer = ((n - 1) \ 5) * 44
             Place(New Label With {.Bounds = New Rectangle(X, Y, 72, 14), .Font = Small}, "LbResultTime" & n, Me.PnlResultPanel)
-            Place(New TextBox With {.Bounds = New Rectangle(X, Y + 15, 30, 24), .ReadOnly = True, .Font = Big, .BackColor = Color.White, .TabStop = False}, "TbResult" & n, Me.PnlResultPanel)
-            Place(New Label With {.Bounds = New Rectangle(X + 31, Y + 15, 20, 24), .ImageList = Me.ImgLst2, .Visible = False}, "LbCard" & n, Me.PnlResultPanel)
-            Place(New Label With {.Bounds = New Rectangle(X + 51, Y + 15, 20, 24), .Image = My.Resources.game_bonus, .Font = Bold, .Visible = False}, "LbBonus" & n, Me.PnlResultPanel)
+            Place(New TextBox With {.Bounds = New Rectangle(X, Y + 15, 33, 24), .ReadOnly = True, .Font = Big, .BackColor = Color.White, .TabStop = False}, "TbResult" & n, Me.PnlResultPanel)
+            Place(New Label With {.Bounds = New Rectangle(X + 34, Y + 15, 18, 24), .ImageList = Me.ImgLst2, .Visible = False}, "LbCard" & n, Me.PnlResultPanel)
+            Place(New Label With {.Bounds = New Rectangle(X + 52, Y + 15, 19, 24), .Image = My.Resources.game_bonus, .Font = Bold, .Visible = False}, "LbBonus" & n, Me.PnlResultPanel)
         Next
 
         '

@@ -311,6 +311,34 @@ Public Class Cards120Tests
     End Sub
 
     <Fact>
+    Public Sub AnyDeskDebugAndDemoModeAsCoded()
+        Open()
+        Try
+            PostUI(Sub() C(Of Button)("BtnAnyDesk").PerformClick())
+            Assert.Contains("AnyDesk has not installed or file not found!", Box())
+            ' Debug plays the animation of a made-up draw; Escape ends it.
+            OnUI(Sub() C(Of Button)("BtnDebug").PerformClick())
+            Dim Anim As FrmResultAnim_120Cards = OnUI(Function() Application.OpenForms.OfType(Of FrmResultAnim_120Cards).Single)
+            OnUI(Sub() Key(Anim, "OnKeyDown", New KeyEventArgs(Keys.Escape)))
+            Assert.True(Anim.IsDisposed)
+        Finally
+            Close()
+        End Try
+        DEMO_MODE = -1
+        Try
+            Open()
+            OnUI(Sub()
+                     Assert.True(Frm().Timer1.Enabled)
+                     Assert.False(C(Of Button)("BtnDebug").Visible)
+                     Assert.Equal(FormBorderStyle.FixedDialog, Frm().FormBorderStyle)
+                 End Sub)
+        Finally
+            DEMO_MODE = 0
+            Close()
+        End Try
+    End Sub
+
+    <Fact>
     Public Sub StartButtonsSwitchGameAndExitClosesEveryScreenAndReturnsToLogin()
         Open()
         Dim Form As FrmGame_120Cards = OnUI(Function() Frm())
