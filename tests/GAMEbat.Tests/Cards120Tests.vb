@@ -110,231 +110,218 @@ Public Class Cards120Tests
         OnUI(Sub() Global.GAME.bat.My.MyProject.Forms.FrmLogin.Hide())
     End Sub
 
-    <Fact>
-    Public Sub ScreenShowsAgentBalanceClockCountdownResultsAndGames()
-        SetDraw(149, "07", "hearts")
+    ''' <summary>
+    ''' Runs Body on the open screen, then takes the draws back and closes it.
+    ''' </summary>
+    Private Sub OnScreen(ByVal Body As Action)
         Try
             Open()
-            Assert.Equal("1001", OnUI(Function() C(Of Label)("LbAgentId").Text))
-            Assert.Equal("Counter One", OnUI(Function() C(Of Label)("LbAgentName").Text))
-            Assert.True(WaitFor(Function() C(Of TextBox)("TbResult149").Text = "07"))
-            OnUI(Sub()
-                     Assert.Equal("Hearts.png", C(Of Label)("LbCard149").ImageKey)
-                     Assert.True(C(Of Label)("LbCard149").Visible)
-                     Assert.Equal("11:51 PM", C(Of Label)("LbResultTime149").Text)
-                     Assert.Equal("", C(Of TextBox)("TbResult150").Text)
-                     Assert.False(C(Of Label)("LbCard150").Visible)
-                     Assert.True(C(Of Button)("BtnStart_120Digits").Visible)
-                 End Sub)
-            ' The countdown runs to the stand-in's next draw.
-            Assert.True(WaitFor(Function() Math.Abs(TimeSpan.Parse(C(Of Label)("LbTimeLeft").Text).TotalSeconds - (GetDateTimeFromUnix(NextDrawTime_120Cards) - Now).TotalSeconds) < 3))
-            ' The phone label turns into the balance and back.
-            OnUI(Sub()
-                     Dim Phone As Label = C(Of Label)("LbPhone")
-                     Assert.Equal(ContactPhone_120Cards, Phone.Text)
-                     Key(Phone, "OnClick", EventArgs.Empty)
-                     Assert.Equal(Format(Balance, "0.00"), Phone.Text)
-                     Key(Phone, "OnClick", EventArgs.Empty)
-                     Assert.Equal(ContactPhone_120Cards, Phone.Text)
-                 End Sub)
+            Body()
         Finally
             Undraw()
             Close()
         End Try
+    End Sub
+
+    <Fact>
+    Public Sub ScreenShowsAgentBalanceClockCountdownResultsAndGames()
+        SetDraw(149, "07", "hearts")
+        OnScreen(Sub()
+                     Assert.Equal("1001", OnUI(Function() C(Of Label)("LbAgentId").Text))
+                     Assert.Equal("Counter One", OnUI(Function() C(Of Label)("LbAgentName").Text))
+                     Assert.True(WaitFor(Function() C(Of TextBox)("TbResult149").Text = "07"))
+                     OnUI(Sub()
+                              Assert.Equal("Hearts.png", C(Of Label)("LbCard149").ImageKey)
+                              Assert.True(C(Of Label)("LbCard149").Visible)
+                              Assert.Equal("11:51 PM", C(Of Label)("LbResultTime149").Text)
+                              Assert.Equal("", C(Of TextBox)("TbResult150").Text)
+                              Assert.False(C(Of Label)("LbCard150").Visible)
+                              Assert.True(C(Of Button)("BtnStart_120Digits").Visible)
+                          End Sub)
+                     ' The countdown runs to the stand-in's next draw.
+                     Assert.True(WaitFor(Function() Math.Abs(TimeSpan.Parse(C(Of Label)("LbTimeLeft").Text).TotalSeconds - (GetDateTimeFromUnix(NextDrawTime_120Cards) - Now).TotalSeconds) < 3))
+                     ' The phone label turns into the balance and back.
+                     OnUI(Sub()
+                              Dim Phone As Label = C(Of Label)("LbPhone")
+                              Assert.Equal(ContactPhone_120Cards, Phone.Text)
+                              Key(Phone, "OnClick", EventArgs.Empty)
+                              Assert.Equal(Format(Balance, "0.00"), Phone.Text)
+                              Key(Phone, "OnClick", EventArgs.Empty)
+                              Assert.Equal(ContactPhone_120Cards, Phone.Text)
+                          End Sub)
+                 End Sub)
     End Sub
 
     <Fact>
     Public Sub BetsInCellsAndRowBoxesAddUpArrowsMoveAndClearEmpties()
-        Open()
-        Try
-            Type("TbSpades04", "3")
-            Assert.Equal("3", OnUI(Function() C(Of Label)("LbTicket").Text))
-            Type("TbSpades0005", "2")
-            OnUI(Sub()
-                     Assert.Equal("5", C(Of TextBox)("TbSpades04").Text)
-                     Assert.Equal("2", C(Of TextBox)("TbSpades00").Text)
-                     Assert.Equal("15", C(Of Label)("LbTicket").Text)
-                     Assert.Equal("30", C(Of TextBox)("TbTsnResult").Text)
+        OnScreen(Sub()
+                     Type("TbSpades04", "3")
+                     Assert.Equal("3", OnUI(Function() C(Of Label)("LbTicket").Text))
+                     Type("TbSpades0005", "2")
+                     OnUI(Sub()
+                              Assert.Equal("5", C(Of TextBox)("TbSpades04").Text)
+                              Assert.Equal("2", C(Of TextBox)("TbSpades00").Text)
+                              Assert.Equal("15", C(Of Label)("LbTicket").Text)
+                              Assert.Equal("30", C(Of TextBox)("TbTsnResult").Text)
+                          End Sub)
+                     ' Arrows: down out of Spades into Diamonds, right into the row boxes and on to Hearts,
+                     ' up out of Clubs into Hearts.
+                     For Each M As String() In {({"TbSpades27", "Down", "TbDiamonds03"}), ({"TbSpades05", "Right", "TbSpades0005"}),
+                                                 ({"TbSpades0005", "Right", "TbHearts0005"}), ({"TbHearts0005", "Right", "TbHearts00"}),
+                                                 ({"TbClubs02", "Up", "TbHearts26"}), ({"TbDiamonds07", "Left", "TbDiamonds06"})}
+                         OnUI(Sub()
+                                  C(Of TextBox)(M(0)).Focus()
+                                  Key(C(Of TextBox)(M(0)), "OnKeyUp", New KeyEventArgs([Enum].Parse(GetType(Keys), M(1))))
+                                  Assert.Equal(M(2), Frm().ActiveControl.Name)
+                              End Sub)
+                     Next
+                     OnUI(Sub() Key(Frm(), "OnKeyDown", New KeyEventArgs(Keys.C)))
+                     OnUI(Sub()
+                              Assert.Equal("", C(Of TextBox)("TbSpades04").Text)
+                              Assert.Equal("", C(Of TextBox)("TbSpades0005").Text)
+                              Assert.Equal("", C(Of Label)("LbTicket").Text)
+                          End Sub)
                  End Sub)
-            ' Arrows: down out of Spades into Diamonds, right into the row boxes and on to Hearts,
-            ' up out of Clubs into Hearts.
-            For Each M As String() In {({"TbSpades27", "Down", "TbDiamonds03"}), ({"TbSpades05", "Right", "TbSpades0005"}),
-                                        ({"TbSpades0005", "Right", "TbHearts0005"}), ({"TbHearts0005", "Right", "TbHearts00"}),
-                                        ({"TbClubs02", "Up", "TbHearts26"}), ({"TbDiamonds07", "Left", "TbDiamonds06"})}
-                OnUI(Sub()
-                         C(Of TextBox)(M(0)).Focus()
-                         Key(C(Of TextBox)(M(0)), "OnKeyUp", New KeyEventArgs([Enum].Parse(GetType(Keys), M(1))))
-                         Assert.Equal(M(2), Frm().ActiveControl.Name)
-                     End Sub)
-            Next
-            OnUI(Sub() Key(Frm(), "OnKeyDown", New KeyEventArgs(Keys.C)))
-            OnUI(Sub()
-                     Assert.Equal("", C(Of TextBox)("TbSpades04").Text)
-                     Assert.Equal("", C(Of TextBox)("TbSpades0005").Text)
-                     Assert.Equal("", C(Of Label)("LbTicket").Text)
-                 End Sub)
-        Finally
-            Close()
-        End Try
     End Sub
 
     <Fact>
     Public Sub PrintSellsForNextOrChosenDrawsPrintsAndClearsAndShowsARefusal()
-        Open()
-        Try
-            Dim Before As Double = Balance
-            Type("TbHearts04", "3")
-            Print(True)
-            Dim Printed() As String = Lines()
-            Dim Sold As Global.DrawServer.DrawServer.Ticket = Stand.Tickets.Last
-            Assert.Equal("Barcode : " & Sold.Barcode, Printed(1))
-            Assert.Contains(Printed, Function(l) l.StartsWith("♥ 05-3 "))
-            Assert.Contains("Qty : 3 Total : 6", Printed)
-            Assert.Equal(Game.NextDrawUnix(), New DateTimeOffset(Game.SlotTime(Sold.Slot)).ToUnixTimeSeconds())
-            Assert.Equal("65", Sold.Values(0)("title").ToString)
-            Assert.Equal(Before - 6, Balance)
-            Assert.Equal("", OnUI(Function() C(Of TextBox)("TbHearts04").Text))
+        OnScreen(Sub()
+                     Dim Before As Double = Balance
+                     Type("TbHearts04", "3")
+                     Print(True)
+                     Dim Printed() As String = Lines()
+                     Dim Sold As Global.DrawServer.DrawServer.Ticket = Stand.Tickets.Last
+                     Assert.Equal("Barcode : " & Sold.Barcode, Printed(1))
+                     Assert.Contains(Printed, Function(l) l.StartsWith("♥ 05-3 "))
+                     Assert.Contains("Qty : 3 Total : 6", Printed)
+                     Assert.Equal(Game.NextDrawUnix(), New DateTimeOffset(Game.SlotTime(Sold.Slot)).ToUnixTimeSeconds())
+                     Assert.Equal("65", Sold.Values(0)("title").ToString)
+                     Assert.Equal(Before - 6, Balance)
+                     Assert.Equal("", OnUI(Function() C(Of TextBox)("TbHearts04").Text))
 
-            ' "Next 5": five draws in a row, one barcode each, the total for all five.
-            OnUI(Sub() C(Of ComboBox)("CbDrawTime").SelectedIndex = 1)
-            Type("TbClubs00", "1")
-            Assert.Equal("10", OnUI(Function() C(Of TextBox)("TbTsnResult").Text))
-            Print()
-            Printed = Lines()
-            Dim Five = Stand.Tickets.Skip(Stand.Tickets.Count - 5).ToList
-            Assert.Equal(Enumerable.Range(Sold.Slot, 5), Five.Select(Function(t) t.Slot))
-            For k As Integer = 0 To 4
-                Assert.Equal(Game.SlotText(Five(k).Slot) & " : " & Five(k).Barcode, Printed(k + 1))
-            Next
-            Assert.Contains("Qty : 5 Total : 10", Printed)
-            Assert.Equal(Before - 16, Balance)
+                     ' "Next 5": five draws in a row, one barcode each, the total for all five.
+                     OnUI(Sub() C(Of ComboBox)("CbDrawTime").SelectedIndex = 1)
+                     Type("TbClubs00", "1")
+                     Assert.Equal("10", OnUI(Function() C(Of TextBox)("TbTsnResult").Text))
+                     Print()
+                     Printed = Lines()
+                     Dim Five = Stand.Tickets.Skip(Stand.Tickets.Count - 5).ToList
+                     Assert.Equal(Enumerable.Range(Sold.Slot, 5), Five.Select(Function(t) t.Slot))
+                     For k As Integer = 0 To 4
+                         Assert.Equal(Game.SlotText(Five(k).Slot) & " : " & Five(k).Barcode, Printed(k + 1))
+                     Next
+                     Assert.Contains("Qty : 5 Total : 10", Printed)
+                     Assert.Equal(Before - 16, Balance)
 
-            ' A later draw chosen by its time.
-            OnUI(Sub() C(Of ComboBox)("CbDrawTime").SelectedIndex = 8)
-            Dim Chosen As String = OnUI(Function() C(Of ComboBox)("CbDrawTime").Text)
-            Type("TbDiamonds29", "1")
-            Print()
-            Assert.Equal(Chosen, Game.SlotText(Stand.Tickets.Last.Slot))
+                     ' A later draw chosen by its time.
+                     OnUI(Sub() C(Of ComboBox)("CbDrawTime").SelectedIndex = 8)
+                     Dim Chosen As String = OnUI(Function() C(Of ComboBox)("CbDrawTime").Text)
+                     Type("TbDiamonds29", "1")
+                     Print()
+                     Assert.Equal(Chosen, Game.SlotText(Stand.Tickets.Last.Slot))
 
-            ' A sale the server refuses shows its message.
-            Type("TbSpades00", "9999")
-            PostUI(Sub() C(Of Button)("BtnPrint").PerformClick())
-            Assert.Contains("Buy has been failed, Insufficient balance", Box())
-        Finally
-            Close()
-        End Try
+                     ' A sale the server refuses shows its message.
+                     Type("TbSpades00", "9999")
+                     PostUI(Sub() C(Of Button)("BtnPrint").PerformClick())
+                     Assert.Contains("Buy has been failed, Insufficient balance", Box())
+                 End Sub)
     End Sub
 
     <Fact>
     Public Sub LuckyPickFillsTheCountGivenInItsBox()
-        Open()
-        Try
-            Type("TbLP", "4x")
-            Assert.Equal("4", OnUI(Function() C(Of TextBox)("TbLP").Text))
-            OnUI(Sub() Key(Frm(), "OnKeyDown", New KeyEventArgs(Keys.L)))
-            OnUI(Sub()
-                     Assert.Equal("4", C(Of Label)("LbTicket").Text)
-                     Dim Cells = Frm().Controls.Find("PnlSpades", False).Concat(Frm().Controls.Find("PnlClubs", False)) _
-                                      .Concat(Frm().Controls.Find("PnlHearts", False)).Concat(Frm().Controls.Find("PnlDiamonds", False)) _
-                                      .SelectMany(Function(p) p.Controls.OfType(Of TextBox)).Where(Function(t) t.Text <> "")
-                     Assert.Equal(4, Cells.Count)
-                     Assert.True(Cells.All(Function(t) t.Text = "1"))
+        OnScreen(Sub()
+                     Type("TbLP", "4x")
+                     Assert.Equal("4", OnUI(Function() C(Of TextBox)("TbLP").Text))
+                     OnUI(Sub() Key(Frm(), "OnKeyDown", New KeyEventArgs(Keys.L)))
+                     OnUI(Sub()
+                              Assert.Equal("4", C(Of Label)("LbTicket").Text)
+                              Dim Cells = Frm().Controls.Find("PnlSpades", False).Concat(Frm().Controls.Find("PnlClubs", False)) _
+                                               .Concat(Frm().Controls.Find("PnlHearts", False)).Concat(Frm().Controls.Find("PnlDiamonds", False)) _
+                                               .SelectMany(Function(p) p.Controls.OfType(Of TextBox)).Where(Function(t) t.Text <> "")
+                              Assert.Equal(4, Cells.Count)
+                              Assert.True(Cells.All(Function(t) t.Text = "1"))
+                          End Sub)
+                     Type("TbLP", "121")
+                     PostUI(Sub() C(Of Button)("BtnLP").PerformClick())
+                     Assert.Contains("Please enter number between 1 to 120", Box())
                  End Sub)
-            Type("TbLP", "121")
-            PostUI(Sub() C(Of Button)("BtnLP").PerformClick())
-            Assert.Contains("Please enter number between 1 to 120", Box())
-        Finally
-            Close()
-        End Try
     End Sub
 
     <Fact>
     Public Sub ClaimPaysAWinnerAndRefusesShortCodesAndLosers()
-        Open()
-        Try
-            ' Two tickets on the day's last draw (11:57 PM): clubs 12 and spades 12.
-            OnUI(Sub() C(Of ComboBox)("CbDrawTime").Text = Game.SlotText(150))
-            Type("TbClubs11", "2")
-            Print()
-            Dim Winner As Global.DrawServer.DrawServer.Ticket = Stand.Tickets.Last
-            OnUI(Sub() C(Of ComboBox)("CbDrawTime").Text = Game.SlotText(150))
-            Type("TbSpades11", "1")
-            Print()
-            Dim Loser As Global.DrawServer.DrawServer.Ticket = Stand.Tickets.Last
-            Assert.Equal(150, Winner.Slot)
-            Assert.Equal(150, Loser.Slot)
-            SetDraw(150, "12", "clubs")
-            Dim Before As Double = Balance
-            For Each M As String() In {({Winner.Barcode, "Win 400"}), ({"1234567", "Barcode information must be eight digits"}),
-                                        ({Loser.Barcode, "Better luck next time"})}
-                OnUI(Sub() C(Of TextBox)("TbTSN").Text = M(0))
-                PostUI(Sub() Key(C(Of TextBox)("TbTSN"), "OnKeyDown", New KeyEventArgs(Keys.Enter)))
-                Assert.Contains(M(1), Box())
-                If M(0) = Winner.Barcode Then
-                    Box(3)
-                    Assert.True(WaitFor(Function() Lines().Contains("Win : 400")))
-                    Assert.Equal(Before + 400, Balance)
-                End If
-            Next
-        Finally
-            Undraw()
-            Close()
-        End Try
+        OnScreen(Sub()
+                     ' Two tickets on the day's last draw (11:57 PM): clubs 12 and spades 12.
+                     OnUI(Sub() C(Of ComboBox)("CbDrawTime").Text = Game.SlotText(150))
+                     Type("TbClubs11", "2")
+                     Print()
+                     Dim Winner As Global.DrawServer.DrawServer.Ticket = Stand.Tickets.Last
+                     OnUI(Sub() C(Of ComboBox)("CbDrawTime").Text = Game.SlotText(150))
+                     Type("TbSpades11", "1")
+                     Print()
+                     Dim Loser As Global.DrawServer.DrawServer.Ticket = Stand.Tickets.Last
+                     Assert.Equal(150, Winner.Slot)
+                     Assert.Equal(150, Loser.Slot)
+                     SetDraw(150, "12", "clubs")
+                     Dim Before As Double = Balance
+                     For Each M As String() In {({Winner.Barcode, "Win 400"}), ({"1234567", "Barcode information must be eight digits"}),
+                                                 ({Loser.Barcode, "Better luck next time"})}
+                         OnUI(Sub() C(Of TextBox)("TbTSN").Text = M(0))
+                         PostUI(Sub() Key(C(Of TextBox)("TbTSN"), "OnKeyDown", New KeyEventArgs(Keys.Enter)))
+                         Assert.Contains(M(1), Box())
+                         If M(0) = Winner.Barcode Then
+                             Box(3)
+                             Assert.True(WaitFor(Function() Lines().Contains("Win : 400")))
+                             Assert.Equal(Before + 400, Balance)
+                         End If
+                     Next
+                 End Sub)
     End Sub
 
     <Fact>
     Public Sub NewDrawShowsItsResultWithTheAnimationUnlessTickedOffAndUpdateResultReads()
         SetDraw(148, "01", "spades")
-        Try
-            Open()
-            Assert.True(WaitFor(Function() C(Of TextBox)("TbResult148").Text = "01"))
-            OnUI(Sub() C(Of CheckBox)("CkbNoAnimation").Checked = True)
-            SetDraw(149, "22", "diamonds")
-            Assert.True(WaitFor(Function() C(Of TextBox)("TbResult149").Text = "22", 15))
-            Assert.False(OnUI(Function() Application.OpenForms.OfType(Of FrmResultAnim_120Cards).Any))
-            OnUI(Sub() C(Of CheckBox)("CkbNoAnimation").Checked = False)
-            SetDraw(150, "30", "clubs")
-            Assert.True(WaitFor(Function() Application.OpenForms.OfType(Of FrmResultAnim_120Cards).Any, 15))
-            Assert.Equal("30", OnUI(Function() C(Of TextBox)("TbResult150").Text))
-            Assert.True(WaitFor(Function() Not Application.OpenForms.OfType(Of FrmResultAnim_120Cards).Any, 20))
-            ' Update Result reads the results again at once.
-            SetDraw(150, "09", "hearts")
-            OnUI(Sub() C(Of Button)("BtnUpdateResult").PerformClick())
-            OnUI(Sub()
-                     Assert.Equal("09", C(Of TextBox)("TbResult150").Text)
-                     Assert.Equal("Hearts.png", C(Of Label)("LbCard150").ImageKey)
+        OnScreen(Sub()
+                     Assert.True(WaitFor(Function() C(Of TextBox)("TbResult148").Text = "01"))
+                     OnUI(Sub() C(Of CheckBox)("CkbNoAnimation").Checked = True)
+                     SetDraw(149, "22", "diamonds")
+                     Assert.True(WaitFor(Function() C(Of TextBox)("TbResult149").Text = "22", 15))
+                     Assert.False(OnUI(Function() Application.OpenForms.OfType(Of FrmResultAnim_120Cards).Any))
+                     OnUI(Sub() C(Of CheckBox)("CkbNoAnimation").Checked = False)
+                     SetDraw(150, "30", "clubs")
+                     Assert.True(WaitFor(Function() Application.OpenForms.OfType(Of FrmResultAnim_120Cards).Any, 15))
+                     Assert.Equal("30", OnUI(Function() C(Of TextBox)("TbResult150").Text))
+                     Assert.True(WaitFor(Function() Not Application.OpenForms.OfType(Of FrmResultAnim_120Cards).Any, 20))
+                     ' Update Result reads the results again at once.
+                     SetDraw(150, "09", "hearts")
+                     OnUI(Sub() C(Of Button)("BtnUpdateResult").PerformClick())
+                     OnUI(Sub()
+                              Assert.Equal("09", C(Of TextBox)("TbResult150").Text)
+                              Assert.Equal("Hearts.png", C(Of Label)("LbCard150").ImageKey)
+                          End Sub)
                  End Sub)
-        Finally
-            Undraw()
-            Close()
-        End Try
     End Sub
 
     <Fact>
     Public Sub AnyDeskDebugAndDemoModeAsCoded()
-        Open()
-        Try
-            PostUI(Sub() C(Of Button)("BtnAnyDesk").PerformClick())
-            Assert.Contains("AnyDesk has not installed or file not found!", Box())
-            ' Debug plays the animation of a made-up draw; Escape ends it.
-            OnUI(Sub() C(Of Button)("BtnDebug").PerformClick())
-            Dim Anim As FrmResultAnim_120Cards = OnUI(Function() Application.OpenForms.OfType(Of FrmResultAnim_120Cards).Single)
-            OnUI(Sub() Key(Anim, "OnKeyDown", New KeyEventArgs(Keys.Escape)))
-            Assert.True(Anim.IsDisposed)
-        Finally
-            Close()
-        End Try
+        OnScreen(Sub()
+                     PostUI(Sub() C(Of Button)("BtnAnyDesk").PerformClick())
+                     Assert.Contains("AnyDesk has not installed or file not found!", Box())
+                     ' Debug plays the animation of a made-up draw; Escape ends it.
+                     OnUI(Sub() C(Of Button)("BtnDebug").PerformClick())
+                     Dim Anim As FrmResultAnim_120Cards = OnUI(Function() Application.OpenForms.OfType(Of FrmResultAnim_120Cards).Single)
+                     OnUI(Sub() Key(Anim, "OnKeyDown", New KeyEventArgs(Keys.Escape)))
+                     Assert.True(Anim.IsDisposed)
+                 End Sub)
         DEMO_MODE = -1
         Try
-            Open()
-            OnUI(Sub()
-                     Assert.True(Frm().Timer1.Enabled)
-                     Assert.False(C(Of Button)("BtnDebug").Visible)
-                     Assert.Equal(FormBorderStyle.FixedDialog, Frm().FormBorderStyle)
-                 End Sub)
+            OnScreen(Sub() OnUI(Sub()
+                                    Assert.True(Frm().Timer1.Enabled)
+                                    Assert.False(C(Of Button)("BtnDebug").Visible)
+                                    Assert.Equal(FormBorderStyle.FixedDialog, Frm().FormBorderStyle)
+                                End Sub))
         Finally
             DEMO_MODE = 0
-            Close()
         End Try
     End Sub
 
