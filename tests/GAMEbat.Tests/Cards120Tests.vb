@@ -27,22 +27,7 @@ Public Class Cards120Tests
     End Sub
 
     Private Function Frm() As FrmGame_120Cards
-        Return Global.GAME.bat.My.MyProject.Forms.FrmGame_120Cards
-    End Function
-
-    ''' <summary>
-    ''' Closes the next message box and returns its text, held in the box's own fields under Mono.
-    ''' </summary>
-    Private Function Box(Optional ByVal Seconds As Integer = 10) As String
-        Dim Text As String = ""
-        WaitFor(Function()
-                    Dim F As Form = Application.OpenForms.Cast(Of Form).FirstOrDefault(Function(x) x.GetType().Name = "MessageBoxForm")
-                    If F Is Nothing Then Return False
-                    Text = String.Join(" ", F.GetType().GetFields(Flags).Where(Function(x) x.FieldType Is GetType(String)).Select(Function(x) x.GetValue(F)))
-                    F.Close()
-                    Return True
-                End Function, Seconds)
-        Return Text
+        Return Forms().FrmGame_120Cards
     End Function
 
     ''' <summary>
@@ -53,12 +38,12 @@ Public Class Cards120Tests
         PostUI(Sub()
                    If ByKey Then Key(Frm(), "OnKeyDown", New KeyEventArgs(Keys.F12)) Else C(Of Button)("BtnPrint").PerformClick()
                End Sub)
-        Box(3)
+        CloseMessageBox(3)
         Assert.True(WaitFor(Function() C(Of Button)("BtnPrint").Enabled))
     End Sub
 
     Private Function Lines() As String()
-        Return OnUI(Function() Global.GAME.bat.My.MyProject.Forms.FrmPrint.Prp_Lines)
+        Return OnUI(Function() Forms().FrmPrint.Prp_Lines)
     End Function
 
     Private Function C(Of T As Control)(ByVal Name As String) As T
@@ -107,7 +92,7 @@ Public Class Cards120Tests
     Private Sub Close()
         OnUI(Sub() Frm().Close())
         Threading.Thread.Sleep(1200)
-        OnUI(Sub() Global.GAME.bat.My.MyProject.Forms.FrmLogin.Hide())
+        OnUI(Sub() Forms().FrmLogin.Hide())
     End Sub
 
     ''' <summary>
@@ -224,7 +209,7 @@ Public Class Cards120Tests
                      ' A sale the server refuses shows its message.
                      Type("TbSpades00", "9999")
                      PostUI(Sub() C(Of Button)("BtnPrint").PerformClick())
-                     Assert.Contains("Buy has been failed, Insufficient balance", Box())
+                     Assert.Contains("Buy has been failed, Insufficient balance", CloseMessageBox())
                  End Sub)
     End Sub
 
@@ -244,7 +229,7 @@ Public Class Cards120Tests
                           End Sub)
                      Type("TbLP", "121")
                      PostUI(Sub() C(Of Button)("BtnLP").PerformClick())
-                     Assert.Contains("Please enter number between 1 to 120", Box())
+                     Assert.Contains("Please enter number between 1 to 120", CloseMessageBox())
                  End Sub)
     End Sub
 
@@ -268,9 +253,9 @@ Public Class Cards120Tests
                                                  ({Loser.Barcode, "Better luck next time"})}
                          OnUI(Sub() C(Of TextBox)("TbTSN").Text = M(0))
                          PostUI(Sub() Key(C(Of TextBox)("TbTSN"), "OnKeyDown", New KeyEventArgs(Keys.Enter)))
-                         Assert.Contains(M(1), Box())
+                         Assert.Contains(M(1), CloseMessageBox())
                          If M(0) = Winner.Barcode Then
-                             Box(3)
+                             CloseMessageBox(3)
                              Assert.True(WaitFor(Function() Lines().Contains("Win : 400")))
                              Assert.Equal(Before + 400, Balance)
                          End If
@@ -306,7 +291,7 @@ Public Class Cards120Tests
     Public Sub AnyDeskDebugAndDemoModeAsCoded()
         OnScreen(Sub()
                      PostUI(Sub() C(Of Button)("BtnAnyDesk").PerformClick())
-                     Assert.Contains("AnyDesk has not installed or file not found!", Box())
+                     Assert.Contains("AnyDesk has not installed or file not found!", CloseMessageBox())
                      ' Debug plays the animation of a made-up draw; Escape ends it.
                      OnUI(Sub() C(Of Button)("BtnDebug").PerformClick())
                      Dim Anim As FrmResultAnim_120Cards = OnUI(Function() Application.OpenForms.OfType(Of FrmResultAnim_120Cards).Single)
@@ -332,18 +317,18 @@ Public Class Cards120Tests
         Dim Dice As Form = Nothing
         OnUI(Sub()
                  C(Of Button)("BtnStart_Dice").PerformClick()
-                 Dice = Global.GAME.bat.My.MyProject.Forms.FrmGame_Dice
+                 Dice = Forms().FrmGame_Dice
                  Assert.True(Dice.Visible And Not Form.Visible)
                  CType(Dice.Controls.Find("BtnStart_120Cards", True)(0), Button).PerformClick()
                  Assert.True(Form.Visible And Form.Enabled And Not Dice.Visible)
              End Sub)
         PostUI(Sub() Key(Form, "OnKeyDown", New KeyEventArgs(Keys.X)))
-        Assert.Contains("Do you want exit?", Box())
+        Assert.Contains("Do you want exit?", CloseMessageBox())
         Threading.Thread.Sleep(1500)
         Assert.True(Form.IsDisposed And Dice.IsDisposed)
         Assert.True(Form.Prp_StopCurrentTime And Form.Prp_StopNextDrawLeftTime And Form.DoUntilProcessGetGameOptions)
         Assert.False(IsLogin)
-        Assert.True(OnUI(Function() Global.GAME.bat.My.MyProject.Forms.FrmLogin.Visible))
-        OnUI(Sub() Global.GAME.bat.My.MyProject.Forms.FrmLogin.Hide())
+        Assert.True(OnUI(Function() Forms().FrmLogin.Visible))
+        OnUI(Sub() Forms().FrmLogin.Hide())
     End Sub
 End Class
