@@ -363,10 +363,10 @@ Public Class FrmGame_DJL
             If Logout() = True Then
                 IsLogin = False
                 If GAME_120_CARDS_LOADED = True Then
-                    FrmGame_120Digits.Prp_StopCurrentTime = True
-                    FrmGame_120Digits.Prp_StopNextDrawLeftTime = True
-                    FrmGame_120Digits.DoUntilProcessGetGameOptions = True
-                    FrmGame_120Digits.Close()
+                    FrmGame_120Cards.Prp_StopCurrentTime = True
+                    FrmGame_120Cards.Prp_StopNextDrawLeftTime = True
+                    FrmGame_120Cards.DoUntilProcessGetGameOptions = True
+                    FrmGame_120Cards.Close()
                 End If
                 If GAME_120_DIGITS_LOADED = True Then
                     FrmGame_120Digits.Prp_StopCurrentTime = True
