@@ -15,6 +15,8 @@ Public Class FrmGame_Dear
     Private AllPriceLabels() As Label = New Label(3) {}
 
     Private rnd As New Random()
+    ' The draw hours of the sessions 1, 2 and 3 (1, 6 and 8 PM IST).
+    Private ReadOnly DrawHours() As Integer = {13, 18, 20}
 
     ' Refresh series every 300 ticks = 5 minutes
     Private _seriesRefreshTick As Integer = 0
@@ -583,6 +585,42 @@ Public Class FrmGame_Dear
             t.IsBackground = True
             t.Start()
         End If
+
+        ' When a session's draw time passes, the results read so far are the sessions before it;
+        ' its own result is then asked for until the server has drawn it.
+        Static LastTick As DateTime = IstNow
+        For i As Integer = 0 To 2
+            If LastTick.Hour < DrawHours(i) And IstNow.Hour >= DrawHours(i) Then ResultsCount_Dear = i : DrawTimeReached_Dear = True
+        Next
+        LastTick = IstNow
+        If DrawTimeReached_Dear Then
+            DrawTimeReached_Dear = False
+            Dim r As New Threading.Thread(AddressOf FetchResult) With {.IsBackground = True}
+            r.Start()
+        End If
+    End Sub
+
+    ''' <summary>
+    ''' Reads today's results off the UI thread. When the new session's result is in, the balance is
+    ''' read back and FrmResultAnim_Dear plays it; else DrawTimeReached_Dear is set again for the
+    ''' next tick.
+    ''' </summary>
+    Private Sub FetchResult()
+        Dim ResultsAPI As New ClsAPI_Dear
+        Dim Before As Integer = ResultsCount_Dear
+        If ResultsAPI.GetResults() AndAlso ResultsCount_Dear > Before AndAlso ResultsAPI.GetUser() Then
+            Me.BeginInvoke(New UpdateUIDelegate(AddressOf ShowResult))
+        Else
+            ResultsCount_Dear = Before : DrawTimeReached_Dear = True
+        End If
+    End Sub
+
+    Private Sub ShowResult()
+        LbBalance.Text = Format(Balance_Dear, "0.00")
+        Dim R As ClsAPI_Dear.StructDearResult = ResultsList_Dear(ResultsCount_Dear - 1)
+        Dim Anim As New FrmResultAnim_Dear With {.DrawTime = Today.AddHours(DrawHours(R.Session - 1))}
+        For d As Integer = 0 To 4 : Anim.DrawDigits(d) = CInt(R.Numbers(d)) : Next
+        Anim.Show()
     End Sub
 
 

@@ -37,6 +37,8 @@ Public Class FrmResultAnim_Dear
 
     Private Delegate Sub ShowResultAnimationDelegate(digits() As Integer, drawTime As DateTime)
     Public Sub ShowResultAnimation(digits() As Integer, drawTime As DateTime)
+        ' Frames posted during the 5-second hold still arrive once the form is closed.
+        If IsDisposed Then Exit Sub
         Refresh()
 
         If AnimationTime >= 9500 Then

@@ -99,8 +99,9 @@ Public Class ClsAPI_Dear
                     Me.Prp_LastError = "HTTP GET Failed: " & CInt(response.StatusCode).ToString()
                     Return Me.Prp_LastError
                 End If
-                Dim sr As New IO.StreamReader(response.GetResponseStream())
-                Return sr.ReadToEnd()
+                Using sr As New IO.StreamReader(response.GetResponseStream())
+                    Return sr.ReadToEnd()
+                End Using
 
             ElseIf method = ClsAPI.HTTP_Methods.POST_Method Then
                 Dim request As HttpWebRequest = WebRequest.Create(url)
@@ -121,8 +122,9 @@ Public Class ClsAPI_Dear
                     Me.Prp_LastError = "HTTP POST Failed: " & CInt(response.StatusCode).ToString()
                     Return Me.Prp_LastError
                 End If
-                Dim sr As New IO.StreamReader(response.GetResponseStream())
-                Return Trim(sr.ReadToEnd())
+                Using sr As New IO.StreamReader(response.GetResponseStream())
+                    Return Trim(sr.ReadToEnd())
+                End Using
             End If
 
         Catch ex As WebException
@@ -177,8 +179,9 @@ Public Class ClsAPI_Dear
                 Me.Prp_LastError = "HTTP JSON POST Failed: " & CInt(response.StatusCode).ToString()
                 Return Me.Prp_LastError
             End If
-            Dim sr As New IO.StreamReader(response.GetResponseStream())
-            Return Trim(sr.ReadToEnd())
+            Using sr As New IO.StreamReader(response.GetResponseStream())
+                Return Trim(sr.ReadToEnd())
+            End Using
 
         Catch ex As WebException
             Me.Prp_LastError = "HTTP JSON Request Failed: " & ex.Message
