@@ -893,6 +893,12 @@ Public Class FrmGame_Dear
         Me.Hide()
     End Sub
 
+    Private Sub FrmGame_Dear_VisibleChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.VisibleChanged
+        ' Exit and the start buttons hide this form with its timer stopped, and Load runs only
+        ' once: shown again after a login, it shows that balance and counts down again.
+        If Me.Visible Then LbBalance.Text = Format(Balance_Dear, "0.00") : TimerTimeLeft.Start()
+    End Sub
+
     Private Sub FrmGame_Dear_FormClosing(ByVal sender As Object, ByVal e As FormClosingEventArgs) Handles MyBase.FormClosing
         TimerTimeLeft.Stop()
         ' GAME_DEAR_LOADED is set at the end of Load and cleared here on close.

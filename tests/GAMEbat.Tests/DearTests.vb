@@ -246,7 +246,7 @@ Public Class DearTests
     End Sub
 
     <Fact>
-    Public Sub ClearResetsTheRowsAndExitReturnsToTheHomeScreen()
+    Public Sub ClearResetsTheRowsAndExitReturnsToTheHomeScreenAndTheScreenRunsAgainWhenReshown()
         Dim G As FrmGame_Dear = OpenGame()
         OnUI(Sub()
                  G.BtnRandom_R1.PerformClick()
@@ -260,7 +260,11 @@ Public Class DearTests
                  Assert.False(G.Visible)
                  Assert.True(Forms().FrmHome.Visible)
                  Forms().FrmHome.Hide()
-                 G.Close()
+                 G.Show()
              End Sub)
+        ' Shown again (as the Dear start buttons do), its clock runs again.
+        Dim Shown As String = OnUI(Function() G.LbTime.Text)
+        Assert.True(WaitFor(Function() G.LbTime.Text <> Shown, 3))
+        OnUI(Sub() G.Close())
     End Sub
 End Class
