@@ -57,6 +57,19 @@ Public Class DearTests
         Return G
     End Function
 
+    ''' <summary>
+    ''' Runs Test on an open game screen, then puts the stand-in's clock back and closes the screen.
+    ''' </summary>
+    Private Shared Sub WithGame(ByVal Test As Action(Of FrmGame_Dear), Optional ByVal User As String = Email, Optional ByVal Pass As String = "dear1234")
+        Dim G As FrmGame_Dear = OpenGame(User, Pass)
+        Try
+            Test(G)
+        Finally
+            Stand.DearShift = TimeSpan.Zero
+            OnUI(Sub() G.Close())
+        End Try
+    End Sub
+
     <Fact>
     Public Sub LoginSavesTheEmailOffersItWithItsPinAndChangeForgetsIt()
         Dim Saved As String = IO.Path.Combine(Application.StartupPath, "dear_user.txt")
@@ -112,8 +125,7 @@ Public Class DearTests
 
     <Fact>
     Public Sub TheScreenShowsTheIstClockThePastSessionsDisabledAndTheServersSeries()
-        Dim G As FrmGame_Dear = OpenGame()
-        Try
+        WithGame(Sub(G)
             Assert.True(WaitFor(Function() G.LbTime.Text = IstNow.ToString("hh:mm:ss tt")))
             OnUI(Sub()
                      Dim Now_ As TimeSpan = IstNow.TimeOfDay
@@ -129,9 +141,7 @@ Public Class DearTests
                      End If
                      Assert.Equal({"5", "10", "25", "50", "100"}, G.CbQty_R4.Items.Cast(Of String).ToArray())
                  End Sub)
-        Finally
-            OnUI(Sub() G.Close())
-        End Try
+                 End Sub)
     End Sub
 
     ''' <summary>
@@ -145,9 +155,8 @@ Public Class DearTests
 
     <Fact>
     Public Sub BuyingTypedAndRandomRowsDebitsTheBalancePrintsAReceiptAndResetsTheRows()
-        Dim G As FrmGame_Dear = OpenGame()
-        Dim Before As Double = Stand.DearUsers(Email).Balance
-        Try
+        WithGame(Sub(G)
+            Dim Before As Double = Stand.DearUsers(Email).Balance
             OnUI(Sub()
                      OpenSession()
                      G.TbDigits_R1.Text = "04519"
@@ -171,10 +180,7 @@ Public Class DearTests
             Dim Receipt() As String = OnUI(Function() Forms().FrmPrint.Prp_Lines)
             Assert.Equal({"8:00 PM", Numbers, "Total: Rs. 210"}, {Receipt(3), Receipt(6), Receipt(8)})
             Assert.Matches("^\d{8,}$", Receipt(7))
-        Finally
-            Stand.DearShift = TimeSpan.Zero
-            OnUI(Sub() G.Close())
-        End Try
+                 End Sub)
     End Sub
 
     ''' <summary>
@@ -190,8 +196,7 @@ Public Class DearTests
 
     <Fact>
     Public Sub ShortOrEqualRowsAClosedSessionAndARefusedSaleAreRefusedWithTheirMessage()
-        Dim G As FrmGame_Dear = OpenGame("dear@counter.two", "two4321")
-        Try
+        WithGame(Sub(G)
             OnUI(Sub()
                      OpenSession()
                      G.TbDigits_R1.Text = "1234"
@@ -208,16 +213,12 @@ Public Class DearTests
             Assert.Contains("Purchase failed: Insufficient balance", Buy(G, AddressOf OpenSession))
             Assert.Equal(20, Stand.DearUsers("dear@counter.two").Balance)
             Assert.Equal("12345", OnUI(Function() G.TbDigits_R1.Text))
-        Finally
-            Stand.DearShift = TimeSpan.Zero
-            OnUI(Sub() G.Close())
-        End Try
+                 End Sub, "dear@counter.two", "two4321")
     End Sub
 
     <Fact>
     Public Sub WhenADrawTimePassesItsResultIsPlayedOnceDrawnAndTheBalanceReadBack()
-        Dim G As FrmGame_Dear = OpenGame()
-        Try
+        WithGame(Sub(G)
             ' 1 PM has passed on the screen (as its tick marks it) but not yet on the stand-in.
             Stand.DearShift = IstNow.Date.AddHours(13).AddSeconds(-30) - IstNow
             Stand.DearUsers(Email).Balance = 4321
@@ -239,10 +240,7 @@ Public Class DearTests
             Assert.Equal("Draw Time : 01:00 PM", OnUI(Function() Anim.LbDrawTime.Text))
             Assert.Equal("4321.00", OnUI(Function() G.LbBalance.Text))
             Assert.True(WaitFor(Function() Anim.IsDisposed, 25))
-        Finally
-            Stand.DearShift = TimeSpan.Zero
-            OnUI(Sub() G.Close())
-        End Try
+                 End Sub)
     End Sub
 
     <Fact>
