@@ -5,6 +5,10 @@ Imports System.Reflection
 ''' </summary>
 Public Class DearTests
     Private Const Email As String = "dear@counter.one"
+    ''' <summary>
+    ''' Where FrmLogin_Dear keeps the saved email (beside the program: here the test host); removed after each test.
+    ''' </summary>
+    Private Shared ReadOnly Saved As String = IO.Path.Combine(Application.StartupPath, "dear_user.txt")
 
     ''' <summary>
     ''' A key pressed on a form (KeyPreview): its KeyDown handlers get it.
@@ -41,11 +45,12 @@ Public Class DearTests
     ''' </summary>
     Private Shared Function OpenGame(Optional ByVal User As String = Email, Optional ByVal Pass As String = "dear1234") As FrmGame_Dear
         Assert.True(Login())
-        IO.File.Delete(IO.Path.Combine(Application.StartupPath, "dear_user.txt"))
+        IO.File.Delete(Saved)
         Dim R As DialogResult
         Dim L As FrmLogin_Dear = OpenLogin(Sub(x) R = x)
         SignIn(L, User, Pass)
         Assert.True(WaitFor(Function() R = DialogResult.OK))
+        IO.File.Delete(Saved)
         ' Cleared so the quantity lists fill only when the screen's own load has read the series.
         SeriesList_Dear.Clear()
         Dim G As FrmGame_Dear = OnUI(Function()
@@ -72,7 +77,6 @@ Public Class DearTests
 
     <Fact>
     Public Sub LoginSavesTheEmailOffersItWithItsPinAndChangeForgetsIt()
-        Dim Saved As String = IO.Path.Combine(Application.StartupPath, "dear_user.txt")
         IO.File.Delete(Saved)
         Dim R As DialogResult
         Dim F As FrmLogin_Dear = OpenLogin(Sub(x) R = x)
@@ -103,7 +107,6 @@ Public Class DearTests
 
     <Fact>
     Public Sub AWrongPasswordShowsTheServersMessageAndAShortPinIsRefused()
-        Dim Saved As String = IO.Path.Combine(Application.StartupPath, "dear_user.txt")
         IO.File.Delete(Saved)
         Dim R As DialogResult
         Dim F As FrmLogin_Dear = OpenLogin(Sub(x) R = x)
@@ -121,6 +124,7 @@ Public Class DearTests
         Assert.Equal("Invalid email or password", OnUI(Function() F.LbError.Text))
         OnUI(Sub() Press(F, Keys.Escape))
         Assert.True(WaitFor(Function() R = DialogResult.Cancel))
+        IO.File.Delete(Saved)
     End Sub
 
     <Fact>
