@@ -99,6 +99,8 @@ Public Class ClsAPI_Dear
                     Me.Prp_LastError = "HTTP GET Failed: " & CInt(response.StatusCode).ToString()
                     Return Me.Prp_LastError
                 End If
+                ' Closing the reader frees the connection: under Mono one left open keeps it, and a
+                ' third call waits until it times out.
                 Using sr As New IO.StreamReader(response.GetResponseStream())
                     Return sr.ReadToEnd()
                 End Using
