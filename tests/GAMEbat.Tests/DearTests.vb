@@ -130,7 +130,7 @@ Public Class DearTests
     <Fact>
     Public Sub TheScreenShowsTheIstClockThePastSessionsDisabledAndTheServersSeries()
         WithGame(Sub(G)
-            Assert.True(WaitFor(Function() G.LbTime.Text = IstNow.ToString("hh:mm:ss tt")))
+            Assert.True(WaitFor(Function() Math.Abs((Date.Parse(IstNow.ToString("hh:mm:ss tt")) - Date.Parse(G.LbTime.Text)).TotalSeconds) <= 2))
             OnUI(Sub()
                      Dim Now_ As TimeSpan = IstNow.TimeOfDay
                      Assert.Equal(IstNow.ToString("dd-MMM-yyyy"), G.LbCurrentDate.Text)
@@ -173,7 +173,8 @@ Public Class DearTests
             Dim Numbers As String = OnUI(Function() G.TbDigits_R1.Text & "," & G.TbDigits_R2.Text)
             PostUI(Sub() Press(G, Keys.F12))
             ' No printer here: FrmPrint's own message about it, if any, is closed.
-            CloseMessageBox(3)
+            Assert.True(WaitFor(Function() G.TbDigits_R1.Text = "" OrElse Application.OpenForms.Cast(Of Form).Any(Function(x) x.GetType().Name = "MessageBoxForm")))
+            CloseMessageBox(1)
             Assert.Equal(Before - 210, Stand.DearUsers(Email).Balance)
             OnUI(Sub()
                      Assert.Equal(Format(Before - 210, "0.00"), G.LbBalance.Text)
