@@ -243,11 +243,13 @@ Partial Public Class FrmGame_120Digits
         If drawId < 0 Then
             drawId = 1
         End If
+        ' Entries from index 7 on are later single draws, each one draw further.
+        If CbDrawTime.SelectedIndex >= 7 Then drawId = drawId + (CbDrawTime.SelectedIndex - 6)
 
         If CbDrawTime.Text.Contains("Next ") Then
-            ' Choosing a "Next" entry books a block of consecutive draws. Index 0 books 5 draws
-            ' and index 1 books 10, each with its own id starting at drawId.
-            BetPlaces = (CbDrawTime.SelectedIndex + 1) * 5
+            ' Choosing a "Next" entry books a block of consecutive draws. Index 1 books 5 draws
+            ' and index 2 books 10, each with its own id starting at drawId.
+            BetPlaces = CbDrawTime.SelectedIndex * 5
         End If
 
         For count As Integer = 1 To BetPlaces
@@ -274,6 +276,8 @@ Partial Public Class FrmGame_120Digits
             Qty_Digit += Values(ArrIndex)
             sale_stm += ValuesForAPI(ArrIndex)
         Next
+        ' The receipt's Qty and Total cover every draw booked, as the balance is charged.
+        sale_sb = sale_sb * BetPlaces
 
         ' Each API fragment is expected to end with one separator character, which is cut from the
         ' last one before wrapping in brackets.

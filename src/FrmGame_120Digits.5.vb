@@ -330,6 +330,14 @@ Partial Public Class FrmGame_120Digits
         Prp_CollectedAdvanceDrawTime = True
     End Sub
 
+    ''' <summary>
+    ''' "Next  5" ... "Next 30" book that many draws, any other entry one; the total follows.
+    ''' </summary>
+    Private Sub CbDrawTime_TextChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles CbDrawTime.TextChanged
+        Prp_AdvanceDraw = If(CbDrawTime.Text.StartsWith("Next "), CInt(Val(CbDrawTime.Text.Substring(5))), 1)
+        LbTicket_TextChanged(Nothing, Nothing)
+    End Sub
+
     Private Sub ShowResultAmimation()
         If CkbNoAnimation.Checked = True Then Exit Sub
         ' ResultsCount_120Digit must be a valid index into Prp_ResultLists.

@@ -59,6 +59,7 @@ Partial Public Class FrmGame_120Digits
                     End If
                 Next
             Next
+            Call CalTotalTickets()
         Else
             ' The first pick is recorded before the loop so the redraw check can never repeat it.
             list.Add(num * 60 + ticket)
@@ -120,7 +121,7 @@ Partial Public Class FrmGame_120Digits
     End Sub
 
     '' Only number
-    Private Sub TbLP_KeyPress(sender As Object, e As KeyPressEventArgs)
+    Private Sub TbLP_KeyPress(sender As Object, e As KeyPressEventArgs) Handles TbLP.KeyPress
         If Not Char.IsControl(e.KeyChar) AndAlso Not Char.IsDigit(e.KeyChar) Then e.Handled = True
     End Sub
 

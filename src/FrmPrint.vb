@@ -31,13 +31,19 @@ Public Class FrmPrint
             ' With no printer installed the pages are rendered without one and kept as PNG
             ' files in the Receipts folder beside the program.
             If PrinterSettings.InstalledPrinters.Count = 0 Then
-                Dim Preview As New PreviewPrintController
-                PrintDocument1.PrintController = Preview
-                PrintDocument1.Print()
+                ' Mono's preview controller wants a printer too, so each page is drawn on a bitmap.
                 IO.Directory.CreateDirectory(IO.Path.Combine(Application.StartupPath, "Receipts"))
-                For Each Page As PreviewPageInfo In Preview.GetPreviewPageInfo()
-                    Page.Image.Save(IO.Path.Combine(Application.StartupPath, "Receipts", Format(Now, "yyyyMMdd_HHmmss_fff") & ".png"), Imaging.ImageFormat.Png)
-                Next
+                Dim Args As PrintPageEventArgs, PageNo As Integer = 0
+                Do
+                    Dim Page As New Bitmap(400, 1100)
+                    Using G As Graphics = Graphics.FromImage(Page)
+                        G.Clear(Color.White)
+                        Args = New PrintPageEventArgs(G, New Rectangle(0, 0, 400, 1050), New Rectangle(0, 0, 400, 1100), Nothing)
+                        PrintDocument1_PrintPage(PrintDocument1, Args)
+                    End Using
+                    PageNo += 1
+                    Page.Save(IO.Path.Combine(Application.StartupPath, "Receipts", Format(Now, "yyyyMMdd_HHmmss_fff") & "_" & PageNo & ".png"), Imaging.ImageFormat.Png)
+                Loop While Args.HasMorePages
             Else
                 PrintDocument1.PrintController = New StandardPrintController
                 PrintDocument1.Print()
