@@ -58,6 +58,15 @@ Public Class Digits120Tests
         Stand.Games("3") = Real
     End Sub
 
+    Private Sub OnScreen(ByVal Test As Action(Of FrmGame_120Digits))
+        Dim F As FrmGame_120Digits = Open()
+        Try
+            Test(F)
+        Finally
+            Shut(F)
+        End Try
+    End Sub
+
     Private Shared Sub Raise(ByVal C As Control, ByVal Method As String, ByVal Args As EventArgs)
         GetType(Control).GetMethod(Method, Reflection.BindingFlags.Instance Or Reflection.BindingFlags.NonPublic).Invoke(C, {Args})
     End Sub
@@ -96,8 +105,7 @@ Public Class Digits120Tests
     <Fact>
     Public Sub ScreenShowsAgentClockCountdownResultsAndGamesList()
         Stand.Games("3") = New FixedDraws(3, "07", "Black")
-        Dim F As FrmGame_120Digits = Open()
-        Try
+        OnScreen(Sub(F)
             Assert.True(WaitFor(Function() F.TbResult3.Text = "07" And F.LbTimeLeft.Text <> "00:00:00"))
             OnUI(Sub()
                      Assert.True(GAME_120_DIGITS_LOADED)
@@ -112,15 +120,12 @@ Public Class Digits120Tests
                      Raise(F.LbPhone, "OnClick", EventArgs.Empty)
                      Assert.Equal(ContactPhone_120Digit, F.LbPhone.Text)
                  End Sub)
-        Finally
-            Shut(F)
-        End Try
+                 End Sub)
     End Sub
 
     <Fact>
     Public Sub CellsAndRowBoxesAddUpAndArrowKeysMoveBetweenCells()
-        Dim F As FrmGame_120Digits = Open()
-        Try
+        OnScreen(Sub(F)
             OnUI(Sub()
                      Type(F.TbRed00, "3x")
                      Assert.Equal("3", F.TbRed00.Text)
@@ -144,15 +149,12 @@ Public Class Digits120Tests
                      Raise(F.TbRed57, "OnKeyUp", New KeyEventArgs(Keys.Down))
                      Assert.Equal(Drawing.Color.Orange, F.TbRed03.BackColor)
                  End Sub)
-        Finally
-            Shut(F)
-        End Try
+                 End Sub)
     End Sub
 
     <Fact>
     Public Sub PrintSellsForTheNextDrawAndARefusedSaleShowsTheServersMessage()
-        Dim F As FrmGame_120Digits = Open()
-        Try
+        OnScreen(Sub(F)
             Assert.True(WaitFor(Function() Cb(F).Items.Count > 0))
             Dim Before As Double = Balance
             OnUI(Sub() Type(F.TbBlack06, "4"))
@@ -173,15 +175,12 @@ Public Class Digits120Tests
             PostUI(Sub() F.BtnPrint.PerformClick())
             Assert.Contains("Buy has been failed, Draw " & Stand.Games("3").SlotText(T.Slot) & " is closed", CloseMessageBox())
             Assert.Equal(Before - 8, Balance)
-        Finally
-            Shut(F)
-        End Try
+                 End Sub)
     End Sub
 
     <Fact>
     Public Sub NextFiveAndALaterDrawBookThoseDrawsAndChargeEachOne()
-        Dim F As FrmGame_120Digits = Open()
-        Try
+        OnScreen(Sub(F)
             Assert.True(WaitFor(Function() Cb(F).Items.Count > 7))
             Dim Before As Double = Balance, Count As Integer = Stand.Tickets.Count
             Dim FirstSlot As Integer
@@ -210,15 +209,12 @@ Public Class Digits120Tests
                  End Sub)
             Assert.Equal(FirstSlot + 2, Stand.Tickets(Count).Slot)
             Assert.Contains(" Draw " & Stand.Games("3").SlotText(FirstSlot + 2) & "|", Lines())
-        Finally
-            Shut(F)
-        End Try
+                 End Sub)
     End Sub
 
     <Fact>
     Public Sub LuckyPickFillsAndCountsTheCellsAndClearEmptiesThem()
-        Dim F As FrmGame_120Digits = Open()
-        Try
+        OnScreen(Sub(F)
             OnUI(Sub()
                      Type(F.TbLP, "1a0")
                      Assert.Equal("10", F.TbLP.Text)
@@ -234,15 +230,12 @@ Public Class Digits120Tests
                      Assert.Equal(0, Filled.Count)
                      Assert.Equal("", F.LbTicket.Text)
                  End Sub)
-        Finally
-            Shut(F)
-        End Try
+                 End Sub)
     End Sub
 
     <Fact>
     Public Sub ClaimPaysAWinnerAndRefusesShortBarcodesAndLosers()
-        Dim F As FrmGame_120Digits = Open()
-        Try
+        OnScreen(Sub(F)
             Dim Winner As String = Sell(F, "TbBlack06", "2"), Loser As String = Sell(F, "TbRed06", "1")
             Stand.Games("3") = New FixedDraws(150, "07", "Black")
             Dim Before As Double = Balance
@@ -260,15 +253,12 @@ Public Class Digits120Tests
                        End Sub)
                 Assert.Contains(If(Code = Loser, "Better luck next time", "Barcode information must be eight digits"), CloseMessageBox())
             Next
-        Finally
-            Shut(F)
-        End Try
+                 End Sub)
     End Sub
 
     <Fact>
     Public Sub UpdateResultAndANewDrawShowTheResultAnimatedUnlessNoAnimationIsTicked()
-        Dim F As FrmGame_120Digits = Open()
-        Try
+        OnScreen(Sub(F)
             Stand.Games("3") = New FixedDraws(3, "12", "Red")
             OnUI(Sub() F.BtnUpdateResult.PerformClick())
             OnUI(Sub() Assert.Equal("12", F.TbResult3.Text))
@@ -288,9 +278,7 @@ Public Class Digits120Tests
                      Raise(A, "OnKeyDown", New KeyEventArgs(Keys.Escape))
                  End Sub)
             Assert.True(WaitFor(Function() Not Application.OpenForms.OfType(Of FrmResultAnim_120Digits).Any()))
-        Finally
-            Shut(F)
-        End Try
+                 End Sub)
     End Sub
 
     <Fact>
