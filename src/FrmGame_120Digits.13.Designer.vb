@@ -124,7 +124,8 @@ Partial Class FrmGame_120Digits
         Me.ClientSize = New Size(1024, 768)
         Me.KeyPreview = True
         Me.Name = "FrmGame_120Digits"
-        Me.StartPosition = FormStartPosition.CenterScreen
+        Me.StartPosition = FormStartPosition.Manual
+        Me.Location = New Point(0, 0)
         Me.Text = "120 Digits"
         Me.ResumeLayout(False)
     End Sub
