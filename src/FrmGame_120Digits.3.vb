@@ -40,7 +40,8 @@ Partial Public Class FrmGame_120Digits
 
         MRP_120Digit = 1
 
-
+        ' The name and server time shown at once come from this game's options.
+        Call (New ClsAPI_120Digit).GetGameOptions()
         UpdateLoginInfo()
 
         ' The clock is set from the server timestamp before the timer processes start reading it.
