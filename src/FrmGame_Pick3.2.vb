@@ -27,6 +27,8 @@ Partial Public Class FrmGame_Pick3
 
     Dim Prp_UpComingResultTextBox As New TextBox
     Dim Prp_UpComingResultTimeLabel As New Label
+    Private Delegate Sub WriteNextDrawLeftTimeDelegate(TimeLeft As String, SetResultValue As Boolean)
+    Private Delegate Sub WriteCurrentTimeDelegate(CurrentTime As String)
 
     Public Sub New()
         InitializeComponent()

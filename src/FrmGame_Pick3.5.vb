@@ -557,7 +557,7 @@ Partial Public Class FrmGame_Pick3
         End If
     End Sub
 
-    Private Sub TbLP_KeyPress(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyPressEventArgs)
+    Private Sub TbLP_KeyPress(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyPressEventArgs) Handles TbQtyAll.KeyPress
         If Not Character.IsControl(e.KeyChar) AndAlso
             Not Character.IsDigit(e.KeyChar) Then
             e.Handled = True
@@ -664,4 +664,57 @@ Partial Public Class FrmGame_Pick3
 
     End Sub
 
+    Private Sub BtnStart_120Digits_Click(sender As Object, e As EventArgs) Handles BtnStart_120Digits.Click
+        Me.Enabled = False
+        FrmGame_120Digits.Show()
+        FrmGame_120Digits.Focus()
+        FrmGame_120Digits.Enabled = True
+        Me.Hide()
+    End Sub
+
+    Private Sub BtnStart_Dice_Click(sender As Object, e As EventArgs) Handles BtnStart_Dice.Click
+        Me.Enabled = False
+        FrmGame_Dice.Show()
+        FrmGame_Dice.Focus()
+        FrmGame_Dice.Enabled = True
+        Me.Hide()
+    End Sub
+
+    ''' <summary>
+    ''' The Dear screen opens only when its login dialog returns OK; on cancel this form stays.
+    ''' </summary>
+    Private Sub BtnStart_Dear_Click(sender As Object, e As EventArgs) Handles BtnStart_Dear.Click
+        Dim frmLogin As New FrmLogin_Dear()
+        If frmLogin.ShowDialog() = DialogResult.OK Then
+            Me.Enabled = False
+            FrmGame_Dear.Show()
+            FrmGame_Dear.Focus()
+            FrmGame_Dear.Enabled = True
+            Me.Hide()
+        End If
+    End Sub
+
+    ''' <summary>
+    ''' Lucky Pick: random digits in the row of the pressed BtnLP1-4, or in every row for BtnLPAll.
+    ''' A quantity typed in TbQtyAll goes to the picked rows; an empty row quantity becomes 1.
+    ''' </summary>
+    Private Sub BtnLP_Click(sender As Object, e As EventArgs) Handles BtnLP1.Click, BtnLP2.Click, BtnLP3.Click, BtnLP4.Click, BtnLPAll.Click
+        Dim Rnd As New Random
+        Dim Qty() As TextBox = {TbQty012, TbQty345, TbQty678, TbQty91011}
+        Dim Buttons() As Button = {BtnLP1, BtnLP2, BtnLP3, BtnLP4}
+        For Row As Integer = 0 To 3
+            If sender IsNot BtnLPAll And sender IsNot Buttons(Row) Then Continue For
+            For i As Integer = Row * 3 To Row * 3 + 2
+                PnlGame.Controls.Find("Tb" & Format(i, "00"), False)(0).Text = Rnd.Next(0, 10).ToString
+            Next
+            If Val(TbQtyAll.Text) > 0 Then
+                Qty(Row).Text = Val(TbQtyAll.Text).ToString
+            ElseIf Qty(Row).Text = "" Then
+                Qty(Row).Text = "1"
+            End If
+        Next
+        CalTotalTickets()
+    End Sub
+
 End Class
+

@@ -1,5 +1,8 @@
 Imports System.Threading
 
+' The program's state is process-wide (ModGlobal), so the tests run one at a time.
+<Assembly: CollectionBehavior(DisableTestParallelization:=True)>
+
 ''' <summary>
 ''' Runs the program's forms on one UI thread with a message loop, as the program does, against a
 ''' draw server stand-in on 127.0.0.1 that every test shares (port 18808, or GAMEBAT_TEST_PORT).
@@ -22,7 +25,8 @@ Public Module Harness
                 Server = New Global.DrawServer.DrawServer(CInt(Port), GetType(Harness).Assembly.Location)
                 Server.Start()
             End If
-            If UIThread Is Nothing Then
+            ' Quit ends the message loop (Application.Exit); the next test gets a new UI thread.
+            If UIThread Is Nothing OrElse Not UIThread.IsAlive Then
                 Dim Ready As New ManualResetEvent(False)
                 UIThread = New Thread(Sub()
                                           UIContext = New Form With {.ShowInTaskbar = False, .Opacity = 0}
@@ -36,6 +40,20 @@ Public Module Harness
             End If
         End SyncLock
     End Sub
+
+    ''' <summary>
+    ''' Waits up to Seconds for the UI thread's message loop to end, as the program's does at Quit.
+    ''' </summary>
+    Public Function WaitForExit(Optional ByVal Seconds As Integer = 10) As Boolean
+        Return UIThread.Join(Seconds * 1000)
+    End Function
+
+    ''' <summary>
+    ''' The program's default form instances (My.Forms), which are the calling thread's: use it on the UI thread.
+    ''' </summary>
+    Friend Function Forms() As GAME.bat.My.MyProject.MyForms
+        Return GAME.bat.My.MyProject.Forms
+    End Function
 
     Public ReadOnly Property Stand As Global.DrawServer.DrawServer
         Get
@@ -85,7 +103,9 @@ Public Module Harness
         WaitFor(Function()
                     For Each F As Form In Application.OpenForms
                         If F.GetType().Name = "MessageBoxForm" Then
-                            Text = String.Join(" ", F.Controls.Cast(Of Control).Select(Function(c) c.Text)) & " " & F.Text
+                            ' Mono's message box draws its text: read it from the form's string fields.
+                            Text = String.Join(" ", F.GetType().GetFields(Reflection.BindingFlags.Instance Or Reflection.BindingFlags.NonPublic) _
+                                .Where(Function(fi) fi.FieldType Is GetType(String)).Select(Function(fi) fi.GetValue(F))) & " " & F.Text
                             F.Close()
                             Return True
                         End If
