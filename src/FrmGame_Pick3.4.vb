@@ -503,9 +503,9 @@ Partial Public Class FrmGame_Pick3
                                 Return "-1"
                             End If
                             ' "#" stands in for the quote character until the end; e.g. digits 123
-                            ' give {"title":"123","value":"01","pick3_type":"TYPE"}. Gametype is
-                            ' fixed at 1, so value is always "01".
-                            TextForAPI &= "{#title#:#" & DigitList & "#,#value#:#" & Gametype.ToString("D2") & "#,#pick3_type#:#" & GetPick3Type(TxtBox) & "#},"
+                            ' give {"title":"123","value":"01","pick3_type":"TYPE"}; value is the
+                            ' row's quantity, which the receipt's total counts.
+                            TextForAPI &= "{#title#:#" & DigitList & "#,#value#:#" & CInt(Val(TbQty.Text)).ToString("D2") & "#,#pick3_type#:#" & GetPick3Type(TxtBox) & "#},"
                             ValueList = ""
                         End If
                         DigitList = ""
@@ -552,11 +552,6 @@ Partial Public Class FrmGame_Pick3
         Dim TotalQty As Integer = 0
 
 
-        ' A count of exactly 4 is never recounted. Only ClearDigitsValues, by emptying LbTicket,
-        ' lets the count change again.
-        If Val(LbTicket.Text) = 4 Then
-            Exit Sub
-        End If
         ' With AddToToal, a shown count under 4 is the starting total, and the grid quantities are
         ' added to it.
         If Val(LbTicket.Text) < 4 And AddToToal Then

@@ -39,6 +39,8 @@ Public Class FrmResultAnim_Pick3
     End Sub
 
     Public Sub ShowResultAnimation(ByVal DrawNumber As Integer, ByVal DrawTime As DateTime, ByVal DrawBonus As Integer)
+        ' Ticks still queued when the screen closed (Mono runs them) must not hold it again.
+        If IsDisposed Then Exit Sub
         LbDrawNum.Text = CInt(Math.Floor(Rnd() * 1000)).ToString("D3")
         ' While flickering, even numbers show black and odd numbers red; the final colour is
         ' DrawColor.
