@@ -28,15 +28,15 @@ Partial Class FrmGame_Pick3
         Me.LbAgentIdLabel = New Label With {.Name = "LbAgentIdLabel", .Text = "Agent :", .Font = Bold, .Location = New Point(250, 8), .Size = New Size(60, 20)}
         Me.LbAgentId = New Label With {.Name = "LbAgentId", .Font = Bold, .Location = New Point(310, 8), .Size = New Size(80, 20)}
         Me.LbAgentName = New Label With {.Name = "LbAgentName", .Font = Bold, .Location = New Point(390, 8), .Size = New Size(170, 20)}
-        Me.LbPhone = New Label With {.Name = "LbPhone", .Font = Bold, .ForeColor = Color.Blue, .Cursor = Cursors.Hand, .Location = New Point(250, 34), .Size = New Size(150, 22)}
-        Me.LbTime = New Label With {.Name = "LbTime", .Font = Bold, .Location = New Point(410, 34), .Size = New Size(150, 22)}
+        Me.LbPhone = New Label With {.Name = "LbPhone", .Font = Bold, .ForeColor = Color.Blue, .Cursor = Cursors.Hand, .Location = New Point(250, 28), .Size = New Size(150, 22)}
+        Me.LbTime = New Label With {.Name = "LbTime", .Font = Bold, .Location = New Point(410, 28), .Size = New Size(150, 22)}
         Me.LbDrawTimeLabel = New Label With {.Name = "LbDrawTimeLabel", .Text = "Draw Time", .Font = Bold, .Location = New Point(570, 8), .Size = New Size(90, 20)}
         Me.CbDrawTime = New ComboBox With {.Name = "CbDrawTime", .Font = Bold, .Enabled = False, .Location = New Point(660, 5), .Size = New Size(120, 24)}
         Me.LbTimeLeftLabel = New Label With {.Name = "LbTimeLeftLabel", .Text = "Time Left", .Font = Bold, .Location = New Point(570, 38), .Size = New Size(90, 20)}
-        Me.LbTimeLeft = New Label With {.Name = "LbTimeLeft", .Font = Big, .ForeColor = Color.Red, .Location = New Point(660, 30), .Size = New Size(130, 34)}
-        Me.Lbresulttm = New Label With {.Name = "Lbresulttm", .Font = Bold, .ForeColor = Color.DarkGreen, .Location = New Point(125, 46), .Size = New Size(120, 20)}
-        Me.lbNoAnimation = New Label With {.Name = "lbNoAnimation", .Text = "No Animation", .Location = New Point(820, 8), .Size = New Size(80, 18)}
-        Me.CkbNoAnimation = New CheckBox With {.Name = "CkbNoAnimation", .Location = New Point(900, 6), .Size = New Size(20, 20)}
+        Me.LbTimeLeft = New Label With {.Name = "LbTimeLeft", .Font = Big, .ForeColor = Color.Red, .Location = New Point(660, 30), .Size = New Size(150, 34)}
+        Me.Lbresulttm = New Label With {.Name = "Lbresulttm", .Font = Bold, .ForeColor = Color.DarkGreen, .Location = New Point(250, 50), .Size = New Size(310, 20)}
+        Me.lbNoAnimation = New Label With {.Name = "lbNoAnimation", .Text = "No Animation", .Location = New Point(820, 8), .Size = New Size(90, 18)}
+        Me.CkbNoAnimation = New CheckBox With {.Name = "CkbNoAnimation", .Location = New Point(912, 6), .Size = New Size(20, 20)}
 
         ' Prices and prize of a unit.
         Me.Panel1 = New Panel With {.Name = "Panel1", .BorderStyle = BorderStyle.FixedSingle, .Location = New Point(8, 72), .Size = New Size(770, 30)}
@@ -97,7 +97,7 @@ Partial Class FrmGame_Pick3
         Me.PnlGamesList.Controls.AddRange(New Control() {Me.BtnStart_2Digit, Me.BtnStart_120Cards, Me.BtnStart_120Digits, Me.BtnStart_Pick3, Me.BtnStart_Dice, Me.BtnStart_Dear, Me.BtnDebug, Me.BtnLogoDownload})
 
         ' Today's results: 180 rows of time, number and bonus in a scrolling container.
-        Me.PnlResultPanelContainer = New Panel With {.Name = "PnlResultPanelContainer", .AutoScroll = True, .BorderStyle = BorderStyle.FixedSingle, .Location = New Point(788, 36), .Size = New Size(228, 664)}
+        Me.PnlResultPanelContainer = New Panel With {.Name = "PnlResultPanelContainer", .AutoScroll = True, .BorderStyle = BorderStyle.FixedSingle, .Location = New Point(788, 70), .Size = New Size(228, 630)}
         Me.PnlResultPanel = New Panel With {.Name = "PnlResultPanel", .Location = New Point(0, 0), .Size = New Size(205, 180 * 30)}
         For i As Integer = 1 To 180
             AddControl(New Label With {.Name = "LbResultTime" & i, .Font = Bold, .TextAlign = ContentAlignment.MiddleLeft, .Location = New Point(2, (i - 1) * 30 + 3), .Size = New Size(78, 24)}, PnlResultPanel)
@@ -123,7 +123,8 @@ Partial Class FrmGame_Pick3
         Me.ClientSize = New Size(1024, 768)
         Me.KeyPreview = True
         Me.Name = "FrmGame_Pick3"
-        Me.StartPosition = FormStartPosition.CenterScreen
+        Me.StartPosition = FormStartPosition.Manual
+        Me.Location = New Point(0, 0)
         Me.Text = "Pick 3"
         Me.ResumeLayout(False)
     End Sub

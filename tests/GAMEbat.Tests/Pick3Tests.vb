@@ -86,6 +86,8 @@ Public Class Pick3Tests
 
     <Fact>
     Public Sub ScreenShowsAgentClockCountdownResultsGamesAndPhoneTogglesBalance()
+        ' As on the first opening after the login: no Pick 3 options read yet.
+        Timestamp_Pick3 = 0 : NextDrawTime_Pick3 = 0
         Open()
         Dim Game As Global.DrawServer.DrawGame = Stand.Games("4")
         Assert.True(WaitFor(Function() F.LbTime.Text Like "##:##:## ?M" And F.LbTimeLeft.Text Like "00:0#:##" And F.LbTimeLeft.Text <> "00:00:00"))
@@ -222,8 +224,8 @@ Public Class Pick3Tests
                    Raise(F.TbTSN, "OnKeyDown", New KeyEventArgs(Keys.Enter))
                End Sub)
         Assert.Contains("Win 5000", CloseMessageBox())
-        Assert.True(WaitFor(Function() Receipt().Contains("Barcode : " & T.Barcode)))
-        Assert.Contains("Win : 5000", Receipt())
+        Assert.True(WaitFor(Function() Receipt().Contains("CLAIM")))
+        Assert.Contains("Barcode : " & T.Barcode & vbLf & "Win : 5000", Receipt())
         Assert.Equal(Before + 5000, Stand.Retailers("1001").Balance)
         ' Again: already paid. Short: refused before any call. A loser: the server's message.
         PostUI(Sub() Raise(F.TbTSN, "OnKeyDown", New KeyEventArgs(Keys.Enter)))
@@ -302,6 +304,7 @@ Public Class Pick3Tests
 
     <Fact>
     Public Sub DemoModeRunsTheDemoTimer()
+        Dim Old As Integer = DEMO_MODE
         DEMO_MODE = -1
         Try
             Open()
@@ -309,7 +312,7 @@ Public Class Pick3Tests
             Assert.False(F.BtnDebug.Visible)
             Assert.Equal(FormBorderStyle.FixedDialog, F.FormBorderStyle)
         Finally
-            DEMO_MODE = 0
+            DEMO_MODE = Old
         End Try
     End Sub
 End Class
