@@ -196,8 +196,10 @@ Partial Public Class FrmGame_Pick3
                 ' At 20:00:00 there are 14340 seconds left, and 14340 / 300 = 47.8. Then 180 -
                 ' 47.8 = 132.2, which rounds up to draw id 133.
                 Dim DrawId2 As Integer = CInt(Math.Ceiling(180 - (mUnixTime / 300)))
+                ' A later draw time chosen from the list books that draw, as the receipt says.
+                If Not CbDrawTime.Text.Contains("Next ") And CbDrawTime.SelectedIndex >= 0 Then DrawId2 += Math.Max(0, CInt((CDate(CbDrawTime.Text).TimeOfDay - Prp_NextDrawTime.TimeOfDay).TotalMinutes / 5))
                 ' A "Next " choice books several draws in a row, (SelectedIndex + 1) * 5 of them.
-                ' Index 1 gives 10 draws. Any other choice books only the current draw.
+                ' Index 1 gives 10 draws. Any other choice books one draw.
                 If CbDrawTime.Text.Contains("Next ") Then
                     BetAmount = (CbDrawTime.SelectedIndex + 1) * 5
                     ' The total is multiplied by the same draw count so the receipt shows the cost

@@ -664,19 +664,15 @@ Partial Public Class FrmGame_Pick3
 
     End Sub
 
-    Private Sub BtnStart_120Digits_Click(sender As Object, e As EventArgs) Handles BtnStart_120Digits.Click
+    ''' <summary>
+    ''' Same hand-over as the 120 Cards button, to Dice or 120 Digits.
+    ''' </summary>
+    Private Sub BtnStart_Dice_Click(sender As Object, e As EventArgs) Handles BtnStart_Dice.Click, BtnStart_120Digits.Click
+        Dim Game As Form = If(sender Is BtnStart_Dice, CType(FrmGame_Dice, Form), FrmGame_120Digits)
         Me.Enabled = False
-        FrmGame_120Digits.Show()
-        FrmGame_120Digits.Focus()
-        FrmGame_120Digits.Enabled = True
-        Me.Hide()
-    End Sub
-
-    Private Sub BtnStart_Dice_Click(sender As Object, e As EventArgs) Handles BtnStart_Dice.Click
-        Me.Enabled = False
-        FrmGame_Dice.Show()
-        FrmGame_Dice.Focus()
-        FrmGame_Dice.Enabled = True
+        Game.Show()
+        Game.Focus()
+        Game.Enabled = True
         Me.Hide()
     End Sub
 

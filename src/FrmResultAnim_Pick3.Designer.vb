@@ -2,21 +2,6 @@
 Partial Class FrmResultAnim_Pick3
     Inherits System.Windows.Forms.Form
 
-    'Form overrides dispose to clean up the component list.
-    <System.Diagnostics.DebuggerNonUserCode()> _
-    Protected Overrides Sub Dispose(ByVal disposing As Boolean)
-        Try
-            If disposing AndAlso components IsNot Nothing Then
-                components.Dispose()
-            End If
-        Finally
-            MyBase.Dispose(disposing)
-        End Try
-    End Sub
-
-    'Required by the Windows Form Designer
-    Private components As System.ComponentModel.IContainer
-
     <System.Diagnostics.DebuggerStepThrough()> _
     Private Sub InitializeComponent()
         Me.LbDrawTime = New Label With {.Name = "LbDrawTime", .AutoSize = True, .BackColor = Color.Transparent, .Font = New Font("Microsoft Sans Serif", 30.0!, FontStyle.Bold), .ForeColor = Color.Blue, .Location = New Point(292, 93), .Text = "Draw Time : 9:04"}

@@ -57,23 +57,21 @@ Public Class FrmResultAnim_Pick3
             Me.Refresh()
             ' Blocks the UI thread, keeping the final result on screen for 5 s before closing.
             Threading.Thread.Sleep(5000)
-            Try
-                AnimationThread.Abort()
-            Catch ex As Exception
-            End Try
-            Me.Close()
+            EndAnimation()
         End If
+    End Sub
+
+    Private Sub EndAnimation()
+        Try
+            AnimationThread.Abort()
+        Catch ex As Exception
+        End Try
+        Me.Close()
     End Sub
 
     Private Sub FrmResultAnim_KeyDown(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyEventArgs) Handles MyBase.KeyDown
         ' Escape ends the animation early.
-        If e.KeyCode = Keys.Escape Then
-            Try
-                AnimationThread.Abort()
-            Catch ex As Exception
-            End Try
-            Me.Close()
-        End If
+        If e.KeyCode = Keys.Escape Then EndAnimation()
     End Sub
 
 End Class

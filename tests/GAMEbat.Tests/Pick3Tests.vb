@@ -141,7 +141,7 @@ Public Class Pick3Tests
     End Sub
 
     <Fact>
-    Public Sub F12SellsTheRowsForTheNextDrawOrTheNextFiveAndARefusalShowsTheServerMessage()
+    Public Sub F12SellsTheRowsForTheNextDrawTheNextFiveOrAChosenDrawAndARefusalShowsTheServerMessage()
         Open()
         Dim Game As Global.DrawServer.DrawGame = Stand.Games("4")
         Dim Next1 As Integer = Game.LatestDrawn() + 1
@@ -172,6 +172,14 @@ Public Class Pick3Tests
             Assert.Contains(Game.SlotText(x.Slot) & " : " & x.Barcode, Lines)
         Next
         Assert.Contains("Qty : 5 Total : 25", Lines)
+
+        ' A later draw time from the list: that draw is sold and printed.
+        Dim Later As Integer = OnUI(Function() DrawTime().Items.IndexOf(Game.SlotText(Next1 + 2)))
+        OnUI(Sub() DrawTime().SelectedIndex = Later)
+        FillRow(0, "555", "1")
+        OnUI(Sub() F.BtnPrint.PerformClick())
+        Assert.Equal(Next1 + 2, Stand.Tickets.Last().Slot)
+        Assert.Contains("Draw " & Game.SlotText(Next1 + 2), Receipt())
 
         ' Refused: the server's reason is shown and nothing is taken.
         Stand.Retailers("1001").Balance = 3
