@@ -9,12 +9,6 @@ Public Class Pick3Tests
     Private ReadOnly OldTZ As String = Environment.GetEnvironmentVariable("TZ")
     Private F As FrmGame_Pick3
 
-    Private Shared ReadOnly Property Forms As GAME.bat.My.MyProject.MyForms
-        Get
-            Return GAME.bat.My.MyProject.Forms
-        End Get
-    End Property
-
     Public Sub New()
         Dim Offset As Integer = 12 - DateTime.UtcNow.Hour
         Environment.SetEnvironmentVariable("TZ", "Etc/GMT" & If(Offset > 0, "-", "+") & Math.Abs(Offset))
@@ -289,12 +283,12 @@ Public Class Pick3Tests
         Open()
         ' Dear asks for its own login first; cancelled, Pick 3 stays.
         PostUI(Sub() F.BtnStart_Dear.PerformClick())
-        Assert.True(WaitFor(Function() Application.OpenForms.OfType(Of FrmLogin_Dear).Any()), "dear")
+        Assert.True(WaitFor(Function() Application.OpenForms.OfType(Of FrmLogin_Dear).Any()))
         OnUI(Sub() Application.OpenForms.OfType(Of FrmLogin_Dear).First().Close())
-        Assert.True(WaitFor(Function() F.Visible And F.Enabled), "back")
-        ' Dice: shown, Pick 3 hidden; Pick 3's start button there brings it back.
+        Assert.True(WaitFor(Function() F.Visible And F.Enabled))
+        ' Dice: shown, Pick 3 hidden; back to Pick 3 as Dice's Pick 3 button does.
         OnUI(Sub() F.BtnStart_Dice.PerformClick())
-        Assert.True(OnUI(Function() Forms.FrmGame_Dice.Visible And Not F.Visible), "dice")
+        Assert.True(OnUI(Function() Forms.FrmGame_Dice.Visible And Not F.Visible))
         OnUI(Sub()
                  Forms.FrmGame_Dice.Hide()
                  F.Show() : F.Enabled = True
@@ -307,7 +301,7 @@ Public Class Pick3Tests
         PostUI(Sub() F.BtnExit.PerformClick())
         Assert.Contains("Do you want exit?", CloseMessageBox())
         Assert.True(WaitFor(Function() F.IsDisposed And Forms.FrmLogin.Visible And
-                                      Not Application.OpenForms.OfType(Of FrmGame_Dice).Any()), OnUI(Function() F.IsDisposed & Forms.FrmLogin.Visible & String.Join(";", Application.OpenForms.Cast(Of Form).Select(Function(x) x.Name & ":" & x.Visible & ":" & String.Join(",", x.Controls.Cast(Of Control).Select(Function(c) c.Text))))))
+                                      Not Application.OpenForms.OfType(Of FrmGame_Dice).Any()))
     End Sub
 
     <Fact>
