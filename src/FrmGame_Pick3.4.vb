@@ -474,7 +474,6 @@ Partial Public Class FrmGame_Pick3
         Return ""
     End Function
     Private Function GetDigitsAndValuesForAPI() As String
-        Dim Gametype As Integer = 1
         Dim DigitCount As Integer = 0
         Dim TextForAPI As String = ""
         Dim DigitList As String = ""
