@@ -4,6 +4,7 @@
 # software started in its place, ends.
 set -e
 cd "$(dirname "$0")/.."
+root=$PWD
 dotnet build src/GAMEbat.vbproj -nologo -v q
 dotnet build stubs/DrawServer/DrawServer.vbproj -nologo -v q
 app=src/bin/Debug/net48
@@ -18,5 +19,6 @@ fi
 trap 'kill $pids 2>/dev/null' EXIT
 cd "$app"
 export MONO_IOMAP=all
+export FONTCONFIG_FILE="$root/stubs/fonts.conf"
 mono GAME.bat.exe || true
 while pgrep -f "^[^ ]*mono[^ ]* [^ ]*GAME\.bat\.exe$" >/dev/null; do sleep 1; done
