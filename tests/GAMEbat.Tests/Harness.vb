@@ -62,22 +62,17 @@ Public Module Harness
     ''' </summary>
     Public Sub CloseForms()
         If UIThread Is Nothing OrElse Not UIThread.IsAlive Then Return
-        ' The stop flags first, so that the loops end before their windows go.
-        OnUI(Sub()
-                 For Each F As Form In Application.OpenForms.Cast(Of Form).ToList()
-                     For Each Flag As String In {"Prp_StopNextDrawLeftTime", "Prp_StopCurrentTime", "DoUntilProcessGetGameOptions"}
-                         If F.GetType().GetField(Flag) IsNot Nothing Then F.GetType().GetField(Flag).SetValue(F, True)
-                     Next
-                 Next
-             End Sub)
-        Thread.Sleep(1500)
         For Pass As Integer = 1 To 2
             OnUI(Sub()
                      For Each F As Form In Application.OpenForms.Cast(Of Form).ToList()
-                         If F IsNot UIContext Then F.Dispose()
+                         If F Is UIContext Then Continue For
+                         For Each Flag As String In {"Prp_StopNextDrawLeftTime", "Prp_StopCurrentTime", "DoUntilProcessGetGameOptions"}
+                             If F.GetType().GetField(Flag) IsNot Nothing Then F.GetType().GetField(Flag).SetValue(F, True)
+                         Next
+                         F.Dispose()
                      Next
                  End Sub)
-            Thread.Sleep(500)
+            Thread.Sleep(1200)
         Next
         GAME_2DIGIT_LOADED = False : GAME_120_CARDS_LOADED = False : GAME_120_DIGITS_LOADED = False
         GAME_PICK3_LOADED = False : GAME_DICE_LOADED = False : GAME_DJL_LOADED = False : GAME_DEAR_LOADED = False
