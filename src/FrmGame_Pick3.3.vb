@@ -30,10 +30,9 @@ Partial Public Class FrmGame_Pick3
         End If
 
         MRP_Pick3 = 1
+        ' The name and server time shown at once come from this game's options.
+        Call (New ClsAPI_Pick3).GetGameOptions()
         UpdateLoginInfo()
-        ' The options (server time, next draw) are read once here, as nothing read them before.
-        Dim OApi As New ClsAPI_Pick3
-        OApi.GetGameOptions()
         ' The clock is seeded from the server timestamp before the current-time process starts.
         Prp_CurrentTime = GetDateTimeFromUnix(Timestamp_Pick3)
         StartProcessCurrentTime()

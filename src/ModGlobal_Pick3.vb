@@ -6,14 +6,7 @@ Module ModGlobal_Pick3
     Public ShowDrawAnimation_Pick3 As Boolean = True
     Public ContactPhone_Pick3 As String = "55501 23456"
     Public Timestamp_Pick3 As ULong
-    ''' <summary>
-    ''' The retailer's name, as the login keeps it.
-    ''' </summary>
-    Public ReadOnly Property RetailerName_Pick3 As String
-        Get
-            Return RetailerName_2Digit
-        End Get
-    End Property
+    Public RetailerName_Pick3 As String
     Public resulttm_Pick3 As String
     Public LastResult_Pick3 As String = ""
     Public ResultsCount_Pick3 As Integer = 0
