@@ -679,7 +679,7 @@ Public Class FrmGame_Dice
         Prp_CollectedAdvanceDrawTime = True
     End Sub
 
-    Private Sub CbDrawTime_TextChanged(sender As Object, e As EventArgs) Handles CbDrawTime.TextChanged
+    Private Sub CbDrawTime_TextChanged(sender As Object, e As EventArgs) Handles CbDrawTime.TextChanged, CbDrawTime.SelectedIndexChanged
         ' The texts must match the list items exactly, including the two spaces in "Next  5".
         If CbDrawTime.Text = "Next  5" Then
             Prp_AdvanceDraw = 5

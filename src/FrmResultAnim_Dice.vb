@@ -128,7 +128,8 @@ Public Class FrmResultAnim_Dice
     Private Function RotateImage(img As Image, angle As Single) As Bitmap
 
         Dim bmp As New Bitmap(img.Width, img.Height)
-        bmp.SetResolution(img.HorizontalResolution, img.VerticalResolution)
+        ' Mono gives a copied bitmap 0 dpi, which SetResolution refuses; the new one keeps its own then.
+        If img.HorizontalResolution > 0 Then bmp.SetResolution(img.HorizontalResolution, img.VerticalResolution)
         Using gr = Graphics.FromImage(bmp)
             gr.TranslateTransform(img.Width \ 2, img.Height \ 2)
             gr.RotateTransform(angle)

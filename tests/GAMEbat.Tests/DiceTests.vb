@@ -201,6 +201,7 @@ Public Class DiceTests
                        Assert.Equal("", Buy())
                        Assert.Equal(Sold + 7, Stand.Tickets.Count)
                        Assert.Equal(Enumerable.Range(N, 5), Stand.Tickets.Skip(Sold + 2).Select(Function(x) x.Slot))
+                       Assert.Equal(Stand.Tickets.Skip(Sold + 2).Select(Function(x) Stood.SlotText(x.Slot) & " : " & x.Barcode), Printed().Skip(1).Take(5))
                        Assert.Equal(Before - 30 - 5 - 25, Balance)
                        ' Refused: more than the balance.
                        Stake(Dice.TxtEttaBet, "9999")
@@ -268,8 +269,9 @@ Public Class DiceTests
                                                                     End Function), "anim")
                                                 Assert.Equal("6,1,6,2,6,3", Anim.DrawNumber)
                                                 Assert.Equal("Draw Time : " & Format(Stood.SlotTime(N + 2), "hh:mm"), OnUI(Function() Anim.LbDrawTime.Text))
-                                                Raise(Anim, "OnKeyDown", New KeyEventArgs(Keys.Escape))
-                                                Assert.True(WaitFor(Function() Anim.IsDisposed), "closed")
+                                                ' The dice turn, the cover slides away and the form closes by itself.
+                                                Assert.True(WaitFor(Function() Anim.IsDisposed, 20), "closed")
+                                                Assert.Equal(-448, Anim.PictureBox2.Top)
                                             End Sub)
     End Sub
 
