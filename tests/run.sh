@@ -7,7 +7,8 @@ cd "$(dirname "$0")/.."
 export FONTCONFIG_FILE="$PWD/stubs/fonts.conf"
 dotnet build tests/GAMEbat.Tests -nologo -v q || exit 1
 tests=$(dotnet test tests/GAMEbat.Tests --no-build --list-tests | sed -n 's/^ *\(GAMEbat\.Tests\.[A-Za-z0-9_.]*\)$/\1/p')
-run() { timeout 150 xvfb-run -a dotnet test tests/GAMEbat.Tests --no-build --filter "FullyQualifiedName=$1"; }
+# A hung test host outlives the timeout and would keep the stand-in's port: it is killed.
+run() { timeout 150 xvfb-run -a dotnet test tests/GAMEbat.Tests --no-build --filter "FullyQualifiedName=$1"; local rc=$?; pkill -9 -f testhost.net48.exe; return $rc; }
 passed=0 failed=0
 for t in $tests; do
   if run "$t" || { echo "RETRY: $t"; run "$t"; }; then
