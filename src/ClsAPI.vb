@@ -133,19 +133,7 @@ Public Class ClsAPI
         Try
             Dim data As JToken = CallServer("results", "game=" & Esc(GameId))
             If data Is Nothing Then Return False
-            Dim arr As JArray = data("results")
-            Dim Results(arr.Count - 1) As StructResultList
-            For i As Integer = 0 To arr.Count - 1
-                Results(i).datanumber = arr(i).Value(Of String)("datanumber")
-                Results(i).datax = arr(i).Value(Of String)("datax")
-                Results(i).timeslot = arr(i).Value(Of String)("timeslot")
-                Results(i).color = arr(i).Value(Of String)("color")
-                Results(i).double_result = arr(i).Value(Of String)("double_result")
-                Results(i).third_result = arr(i).Value(Of String)("third_result")
-                Results(i).fourth_result = arr(i).Value(Of String)("fourth_result")
-                Results(i).card = arr(i).Value(Of String)("card")
-            Next
-            List = Results
+            List = data("results").ToObject(Of StructResultList())()
             Count = CInt(data("count"))
             Return True
         Catch ex As Exception
@@ -216,15 +204,7 @@ Public Class ClsAPI
         Try
             Dim data As JToken = CallServer("bet_details", "day=" & Format(Day, "yyyy-MM-dd"))
             If data Is Nothing Then Return False
-            Dim arr As JArray = data("tickets")
-            Dim Tickets(arr.Count - 1) As StructBetDetail
-            For i As Integer = 0 To arr.Count - 1
-                Tickets(i).game = arr(i).Value(Of String)("game")
-                Tickets(i).timeslot = arr(i).Value(Of String)("timeslot")
-                Tickets(i).barcode = arr(i).Value(Of String)("barcode")
-                Tickets(i).amount = arr(i).Value(Of String)("amount")
-            Next
-            List = Tickets
+            List = data("tickets").ToObject(Of StructBetDetail())()
             Return True
         Catch ex As Exception
             Me.Prp_LastError = "BetDetails failed: " & ex.Message
@@ -239,14 +219,7 @@ Public Class ClsAPI
         Try
             Dim data As JToken = CallServer("day_results", "day=" & Format(Day, "yyyy-MM-dd"))
             If data Is Nothing Then Return False
-            Dim arr As JArray = data("results")
-            Dim Results(arr.Count - 1) As StructDayResult
-            For i As Integer = 0 To arr.Count - 1
-                Results(i).game = arr(i).Value(Of String)("game")
-                Results(i).timeslot = arr(i).Value(Of String)("timeslot")
-                Results(i).result = arr(i).Value(Of String)("result")
-            Next
-            List = Results
+            List = data("results").ToObject(Of StructDayResult())()
             Return True
         Catch ex As Exception
             Me.Prp_LastError = "DayResults failed: " & ex.Message
