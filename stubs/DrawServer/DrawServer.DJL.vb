@@ -149,15 +149,7 @@ Partial Public Class DrawServer
     ''' Pays the tickets of a drawn sale of this retailer once.
     ''' </summary>
     Private Function DJLClaim(ByVal Who As Retailer, ByVal Barcode As String) As JObject
-        Dim T As Ticket = Tickets.Find(Function(x) x.Barcode = Barcode And x.RetailerId = Who.Id And x.GameId = "6")
-        If T Is Nothing Then Return Fail("Invalid ticket")
-        If T.Claimed Then Return Fail("Ticket already claimed")
-        If T.Day <> Today OrElse DJLDraws(T.Slot - 1).Result Is Nothing Then Return Fail("Result not declared yet")
-        Dim Win As Double = T.Values.Sum(Function(x) DJLWin(x.Value(Of String)("ticket"), DJLDraws(T.Slot - 1).Result))
-        If Win <= 0 Then Return Fail("Better luck next time")
-        T.Claimed = True
-        T.Won = Win
-        Who.Balance += Win
-        Return Ok(New JObject From {{"amount", Win.ToString}, {"balance", Who.Balance}})
+        Return Claim(Who, "6", Barcode, Function(T) DJLDraws(T.Slot - 1).Result IsNot Nothing,
+                     Function(T) T.Values.Sum(Function(x) DJLWin(x.Value(Of String)("ticket"), DJLDraws(T.Slot - 1).Result)))
     End Function
 End Class

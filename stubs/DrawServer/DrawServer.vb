@@ -201,11 +201,18 @@ Partial Public Class DrawServer
     ''' Pays a drawn winning ticket of this retailer once.
     ''' </summary>
     Private Function Claim(ByVal Who As Retailer, ByVal Game As DrawGame, ByVal Barcode As String) As JObject
-        Dim T As Ticket = Tickets.Find(Function(x) x.Barcode = Barcode And x.RetailerId = Who.Id And x.GameId = Game.Id)
+        Return Claim(Who, Game.Id, Barcode, Function(T) Game.Drawn(T.Slot), Function(T) Game.Win(T.Values, Game.Result(T.Slot)))
+    End Function
+
+    ''' <summary>
+    ''' Pays a ticket of GameId once when Drawn tells its draw is out and WinOf gives it a win.
+    ''' </summary>
+    Private Function Claim(ByVal Who As Retailer, ByVal GameId As String, ByVal Barcode As String, ByVal Drawn As Func(Of Ticket, Boolean), ByVal WinOf As Func(Of Ticket, Double)) As JObject
+        Dim T As Ticket = Tickets.Find(Function(x) x.Barcode = Barcode And x.RetailerId = Who.Id And x.GameId = GameId)
         If T Is Nothing Then Return Fail("Invalid ticket")
         If T.Claimed Then Return Fail("Ticket already claimed")
-        If T.Day <> Today OrElse Not Game.Drawn(T.Slot) Then Return Fail("Result not declared yet")
-        Dim Win As Double = Game.Win(T.Values, Game.Result(T.Slot))
+        If T.Day <> Today OrElse Not Drawn(T) Then Return Fail("Result not declared yet")
+        Dim Win As Double = WinOf(T)
         If Win <= 0 Then Return Fail("Better luck next time")
         T.Claimed = True
         T.Won = Win
