@@ -118,6 +118,11 @@ Partial Public Class FrmGame_120Cards
                     My.Forms.FrmGame_Dice.Close()
 
                 End If
+                If GAME_DJL_LOADED Then
+                    My.Forms.FrmGame_DJL.Prp_StopCurrentTime = True
+                    My.Forms.FrmGame_DJL.Enabled = True
+                    My.Forms.FrmGame_DJL.Close()
+                End If
                 Me.Close()
             Else
                 BtnExit.Enabled = True

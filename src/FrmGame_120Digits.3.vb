@@ -91,6 +91,7 @@ Partial Public Class FrmGame_120Digits
                     FrmGame_2Digit.Prp_StopNextDrawLeftTime = True
                     FrmGame_2Digit.DoUntilProcessGetGameOptions = True
 
+                    FrmGame_2Digit.Enabled = True
                     FrmGame_2Digit.Close()
                 End If
 
@@ -100,6 +101,7 @@ Partial Public Class FrmGame_120Digits
                     FrmGame_120Cards.Prp_StopNextDrawLeftTime = True
                     FrmGame_120Cards.DoUntilProcessGetGameOptions = True
 
+                    FrmGame_120Cards.Enabled = True
                     FrmGame_120Cards.Close()
                 End If
 
@@ -109,6 +111,7 @@ Partial Public Class FrmGame_120Digits
                     FrmGame_Pick3.Prp_StopNextDrawLeftTime = True
                     FrmGame_Pick3.DoUntilProcessGetGameOptions = True
 
+                    FrmGame_Pick3.Enabled = True
                     FrmGame_Pick3.Close()
                 End If
 
@@ -118,9 +121,15 @@ Partial Public Class FrmGame_120Digits
                     FrmGame_Dice.Prp_StopNextDrawLeftTime = True
                     FrmGame_Dice.DoUntilProcessGetGameOptions = True
 
+                    FrmGame_Dice.Enabled = True
                     FrmGame_Dice.Close()
                 End If
 
+                If GAME_DJL_LOADED Then
+                    FrmGame_DJL.Prp_StopCurrentTime = True
+                    FrmGame_DJL.Enabled = True
+                    FrmGame_DJL.Close()
+                End If
                 Me.Close()
             Else
                 ' If logout fails, the button is enabled again and the form stays open.

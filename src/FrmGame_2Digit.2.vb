@@ -140,25 +140,34 @@ Partial Public Class FrmGame_2Digit
                     My.Forms.FrmGame_120Cards.Prp_StopCurrentTime = True
                     My.Forms.FrmGame_120Cards.Prp_StopNextDrawLeftTime = True
                     My.Forms.FrmGame_120Cards.DoUntilProcessGetGameOptions = True
+                    My.Forms.FrmGame_120Cards.Enabled = True
                     My.Forms.FrmGame_120Cards.Close()
                 End If
                 If GAME_120_DIGITS_LOADED Then
                     My.Forms.FrmGame_120Digits.Prp_StopCurrentTime = True
                     My.Forms.FrmGame_120Digits.Prp_StopNextDrawLeftTime = True
                     My.Forms.FrmGame_120Digits.DoUntilProcessGetGameOptions = True
+                    My.Forms.FrmGame_120Digits.Enabled = True
                     My.Forms.FrmGame_120Digits.Close()
                 End If
                 If GAME_PICK3_LOADED Then
                     My.Forms.FrmGame_Pick3.Prp_StopCurrentTime = True
                     My.Forms.FrmGame_Pick3.Prp_StopNextDrawLeftTime = True
                     My.Forms.FrmGame_Pick3.DoUntilProcessGetGameOptions = True
+                    My.Forms.FrmGame_Pick3.Enabled = True
                     My.Forms.FrmGame_Pick3.Close()
                 End If
                 If GAME_DICE_LOADED Then
                     My.Forms.FrmGame_Dice.Prp_StopCurrentTime = True
                     My.Forms.FrmGame_Dice.Prp_StopNextDrawLeftTime = True
                     My.Forms.FrmGame_Dice.DoUntilProcessGetGameOptions = True
+                    My.Forms.FrmGame_Dice.Enabled = True
                     My.Forms.FrmGame_Dice.Close()
+                End If
+                If GAME_DJL_LOADED Then
+                    My.Forms.FrmGame_DJL.Prp_StopCurrentTime = True
+                    My.Forms.FrmGame_DJL.Enabled = True
+                    My.Forms.FrmGame_DJL.Close()
                 End If
                 Me.Close()
             Else

@@ -362,22 +362,32 @@ Public Class FrmGame_DJL
         If IsLogin Then
             If Logout() = True Then
                 IsLogin = False
+                If GAME_2DIGIT_LOADED = True Then
+                    FrmGame_2Digit.Prp_StopCurrentTime = True
+                    FrmGame_2Digit.Prp_StopNextDrawLeftTime = True
+                    FrmGame_2Digit.DoUntilProcessGetGameOptions = True
+                    FrmGame_2Digit.Enabled = True
+                    FrmGame_2Digit.Close()
+                End If
                 If GAME_120_CARDS_LOADED = True Then
                     FrmGame_120Cards.Prp_StopCurrentTime = True
                     FrmGame_120Cards.Prp_StopNextDrawLeftTime = True
                     FrmGame_120Cards.DoUntilProcessGetGameOptions = True
+                    FrmGame_120Cards.Enabled = True
                     FrmGame_120Cards.Close()
                 End If
                 If GAME_120_DIGITS_LOADED = True Then
                     FrmGame_120Digits.Prp_StopCurrentTime = True
                     FrmGame_120Digits.Prp_StopNextDrawLeftTime = True
                     FrmGame_120Digits.DoUntilProcessGetGameOptions = True
+                    FrmGame_120Digits.Enabled = True
                     FrmGame_120Digits.Close()
                 End If
                 If GAME_PICK3_LOADED = True Then
                     FrmGame_Pick3.Prp_StopCurrentTime = True
                     FrmGame_Pick3.Prp_StopNextDrawLeftTime = True
                     FrmGame_Pick3.DoUntilProcessGetGameOptions = True
+                    FrmGame_Pick3.Enabled = True
                     FrmGame_Pick3.Close()
                 End If
 
@@ -385,6 +395,7 @@ Public Class FrmGame_DJL
                     FrmGame_Dice.Prp_StopCurrentTime = True
                     FrmGame_Dice.Prp_StopNextDrawLeftTime = True
                     FrmGame_Dice.DoUntilProcessGetGameOptions = True
+                    FrmGame_Dice.Enabled = True
                     FrmGame_Dice.Close()
                 End If
                 Me.Close()

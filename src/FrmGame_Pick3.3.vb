@@ -84,6 +84,7 @@ Partial Public Class FrmGame_Pick3
                     FrmGame_2Digit.Prp_StopCurrentTime = True
                     FrmGame_2Digit.Prp_StopNextDrawLeftTime = True
                     FrmGame_2Digit.DoUntilProcessGetGameOptions = True
+                    FrmGame_2Digit.Enabled = True
                     FrmGame_2Digit.Close()
                 End If
 
@@ -91,6 +92,7 @@ Partial Public Class FrmGame_Pick3
                     FrmGame_120Cards.Prp_StopCurrentTime = True
                     FrmGame_120Cards.Prp_StopNextDrawLeftTime = True
                     FrmGame_120Cards.DoUntilProcessGetGameOptions = True
+                    FrmGame_120Cards.Enabled = True
                     FrmGame_120Cards.Close()
                 End If
 
@@ -98,6 +100,7 @@ Partial Public Class FrmGame_Pick3
                     FrmGame_120Digits.Prp_StopCurrentTime = True
                     FrmGame_120Digits.Prp_StopNextDrawLeftTime = True
                     FrmGame_120Digits.DoUntilProcessGetGameOptions = True
+                    FrmGame_120Digits.Enabled = True
                     FrmGame_120Digits.Close()
                 End If
 
@@ -105,9 +108,15 @@ Partial Public Class FrmGame_Pick3
                     FrmGame_Dice.Prp_StopCurrentTime = True
                     FrmGame_Dice.Prp_StopNextDrawLeftTime = True
                     FrmGame_Dice.DoUntilProcessGetGameOptions = True
+                    FrmGame_Dice.Enabled = True
                     FrmGame_Dice.Close()
                 End If
 
+                If GAME_DJL_LOADED Then
+                    FrmGame_DJL.Prp_StopCurrentTime = True
+                    FrmGame_DJL.Enabled = True
+                    FrmGame_DJL.Close()
+                End If
                 Me.Close()
             Else
                 BtnExit.Enabled = True

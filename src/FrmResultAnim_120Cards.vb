@@ -52,8 +52,8 @@ Public Class FrmResultAnim_120Cards
     End Sub
 
     Public Sub ShowResultAnimation(DrawNumber As Integer, DrawCard As String, DrawTime As DateTime, DrawBonus As Integer)
-        ' Frames still queued when the form has closed are dropped (Mono runs them after Close).
-        If IsDisposed Then Exit Sub
+        ' Frames still queued when the hold began or the form closed are dropped (Mono runs them).
+        If IsDisposed OrElse Not AnimationThread.IsAlive Then Exit Sub
 
         Refresh()
 
@@ -89,13 +89,16 @@ Public Class FrmResultAnim_120Cards
             PbDrawCard.Image = FrmGame_120Cards.ImgLst2.Images.Item(StrConv(DrawCard, VbStrConv.ProperCase) & ".png")
             LbDrawBonus.Text = DrawBonus.ToString()
             Refresh()
-            Thread.Sleep(5000)
             Try
                 AnimationThread.Abort()
+                AnimationThread.Join()
 
             Catch ex As Exception
 
             End Try
+            ' Mono puts the painted result on the display only when the messages run.
+            Application.DoEvents()
+            Thread.Sleep(5000)
 
             Close()
         End If

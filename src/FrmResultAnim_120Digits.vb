@@ -47,6 +47,8 @@ Public Class FrmResultAnim_120Digits
     End Sub
 
     Public Sub ShowResultAnimation(ByVal DrawNumber As Integer, ByVal DrawTime As DateTime, ByVal DrawBonus As Integer)
+        ' Frames still queued when the hold began or the form closed are dropped (Mono runs them).
+        If IsDisposed OrElse Not AnimationThread.IsAlive Then Exit Sub
         Me.Refresh()
         If Val(LbDrawNum.Text) >= 60 Then LbDrawNum.Text = "00"
         If Val(LbDrawBonus.Text) >= 9 Then LbDrawBonus.Text = 0
@@ -74,13 +76,16 @@ Public Class FrmResultAnim_120Digits
             LbDrawBonus.Text = DrawBonus.ToString()
             PbDrawColor.BackColor = DrawColor
             Me.Refresh()
+            Try
+                AnimationThread.Abort()
+                AnimationThread.Join()
+            Catch ex As Exception
+            End Try
+            ' Mono puts the painted result on the display only when the messages run.
+            Application.DoEvents()
             ' This sleep blocks the UI thread, keeping the final result on screen for 5 s before
             ' closing.
             Thread.Sleep(5000)
-            Try
-                AnimationThread.Abort()
-            Catch ex As Exception
-            End Try
             Me.Close()
         End If
 

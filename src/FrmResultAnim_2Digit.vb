@@ -52,8 +52,8 @@ Public Class FrmResultAnim_2Digit
 
     Private Delegate Sub ShowResultAnimationDelegate(ByVal DrawNumber As Integer, ByVal DoubleResult As String, ByVal ThirdResult As String, ByVal FourthResult As String, ByVal DrawTime As Date, ByVal DrawBonus As Integer)
     Public Sub ShowResultAnimation(ByVal DrawNumber As Integer, ByVal DoubleResult As String, ByVal ThirdResult As String, ByVal FourthResult As String, ByVal DrawTime As Date, ByVal DrawBonus As Integer)
-        ' Ticks still queued when the screen closed (Mono runs them) must not hold it again.
-        If IsDisposed Then Exit Sub
+        ' Ticks still queued when the hold began or the screen closed (Mono runs them) must not hold it again.
+        If IsDisposed OrElse Not AnimationThread.IsAlive Then Exit Sub
         Me.Refresh()
 
         If Val(LbDrawNum.Text) >= 99 Then
@@ -101,14 +101,17 @@ Public Class FrmResultAnim_2Digit
 
             LbDrawBonus.Text = DrawBonus.ToString()
             Me.Refresh()
-            ' Holds the result for five seconds on the UI thread; key presses wait meanwhile.
-            Thread.Sleep(5000)
 
             Try
                 ' Stops further ticks; any error is ignored so the form still closes.
                 AnimationThread.Abort()
+                AnimationThread.Join()
             Catch ex As Exception
             End Try
+            ' Mono puts the painted result on the display only when the messages run.
+            Application.DoEvents()
+            ' Holds the result for five seconds on the UI thread; key presses wait meanwhile.
+            Thread.Sleep(5000)
             Me.Close()
         End If
 

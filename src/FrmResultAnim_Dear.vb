@@ -37,8 +37,8 @@ Public Class FrmResultAnim_Dear
 
     Private Delegate Sub ShowResultAnimationDelegate(digits() As Integer, drawTime As DateTime)
     Public Sub ShowResultAnimation(digits() As Integer, drawTime As DateTime)
-        ' Frames posted during the 5-second hold still arrive once the form is closed.
-        If IsDisposed Then Exit Sub
+        ' Frames posted before the 5-second hold began still arrive during it or once the form is closed.
+        If IsDisposed OrElse Not AnimationThread.IsAlive Then Exit Sub
         Refresh()
 
         If AnimationTime >= 9500 Then
@@ -51,15 +51,18 @@ Public Class FrmResultAnim_Dear
 
             Refresh()
 
-            ' This runs on the UI thread, so the result stays up 5 seconds while the window is
-            ' unresponsive.
-            Sleep(5000)
-
             Try
                 AnimationThread.Abort()
+                AnimationThread.Join()
             Catch ex As Exception
 
             End Try
+            ' Mono puts the painted result on the display only when the messages run.
+            Application.DoEvents()
+
+            ' This runs on the UI thread, so the result stays up 5 seconds while the window is
+            ' unresponsive.
+            Sleep(5000)
 
             Me.Close()
         Else

@@ -118,6 +118,8 @@ Public Class FrmResultAnim_Dice
         If PictureBox2.Top = -448 Then
             Timer2.Enabled = False
             Me.Refresh()
+            ' Mono puts the painted frame on the display only when the messages run.
+            Application.DoEvents()
             Thread.Sleep(4000) 'Wait for 4000 milliseconds
             Me.Close()
         Else

@@ -39,8 +39,8 @@ Public Class FrmResultAnim_Pick3
     End Sub
 
     Public Sub ShowResultAnimation(ByVal DrawNumber As Integer, ByVal DrawTime As DateTime, ByVal DrawBonus As Integer)
-        ' Ticks still queued when the screen closed (Mono runs them) must not hold it again.
-        If IsDisposed Then Exit Sub
+        ' Ticks still queued when the hold began or the screen closed (Mono runs them) must not hold it again.
+        If IsDisposed OrElse Not AnimationThread.IsAlive Then Exit Sub
         LbDrawNum.Text = CInt(Math.Floor(Rnd() * 1000)).ToString("D3")
         ' While flickering, even numbers show black and odd numbers red; the final colour is
         ' DrawColor.
@@ -55,23 +55,29 @@ Public Class FrmResultAnim_Pick3
             LbDrawBonus.Text = DrawBonus.ToString()
             PbDrawColor.BackColor = DrawColor
             Me.Refresh()
+            StopTicks()
+            ' Mono puts the painted result on the display only when the messages run.
+            Application.DoEvents()
             ' Blocks the UI thread, keeping the final result on screen for 5 s before closing.
             Threading.Thread.Sleep(5000)
-            EndAnimation()
+            Me.Close()
         End If
     End Sub
 
-    Private Sub EndAnimation()
+    Private Sub StopTicks()
         Try
             AnimationThread.Abort()
+            AnimationThread.Join()
         Catch ex As Exception
         End Try
-        Me.Close()
     End Sub
 
     Private Sub FrmResultAnim_KeyDown(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyEventArgs) Handles MyBase.KeyDown
         ' Escape ends the animation early.
-        If e.KeyCode = Keys.Escape Then EndAnimation()
+        If e.KeyCode = Keys.Escape Then
+            StopTicks()
+            Me.Close()
+        End If
     End Sub
 
 End Class

@@ -312,23 +312,14 @@ Public Class Cards120Tests
 
     <Fact>
     Public Sub StartButtonsSwitchGameAndExitClosesEveryScreenAndReturnsToLogin()
-        Open()
-        Dim Form As FrmGame_120Cards = OnUI(Function() Frm())
-        Dim Dice As Form = Nothing
-        OnUI(Sub()
-                 C(Of Button)("BtnStart_Dice").PerformClick()
-                 Dice = Forms().FrmGame_Dice
-                 Assert.True(Dice.Visible And Not Form.Visible)
-                 CType(Dice.Controls.Find("BtnStart_120Cards", True)(0), Button).PerformClick()
-                 Assert.True(Form.Visible And Form.Enabled And Not Dice.Visible)
-             End Sub)
+        ' Every game screen opened by the start buttons, back to 120 Cards by Dice's.
+        Dim Games As List(Of Form) = OpenEveryGame("120Cards")
+        Dim Form As FrmGame_120Cards = Games(0)
+        Assert.True(OnUI(Function() Form.Visible And Form.Enabled And Not Forms().FrmGame_Dice.Visible))
         PostUI(Sub() Key(Form, "OnKeyDown", New KeyEventArgs(Keys.X)))
         Assert.Contains("Do you want exit?", CloseMessageBox())
-        Threading.Thread.Sleep(1500)
-        Assert.True(Form.IsDisposed And Dice.IsDisposed)
-        Assert.True(Form.Prp_StopCurrentTime And Form.Prp_StopNextDrawLeftTime And Form.DoUntilProcessGetGameOptions)
-        Assert.False(IsLogin)
-        Assert.True(OnUI(Function() Forms().FrmLogin.Visible))
+        AssertEveryGameClosed(Games)
+        Assert.True(Form.Prp_StopNextDrawLeftTime And Form.DoUntilProcessGetGameOptions)
         OnUI(Sub() Forms().FrmLogin.Hide())
     End Sub
 End Class

@@ -264,10 +264,11 @@ Public Class DJLTests
 
     <Fact>
     Public Sub ExitReturnsToTheLoginScreen()
-        Dim F As FrmGame_DJL = Open()
-        PostUI(Sub() F.BtnExit.PerformClick())
+        Close(Open())
+        Dim Games As List(Of Form) = OpenEveryGame("2Digit", "DJL")
+        PostUI(Sub() CType(Games(0), FrmGame_DJL).BtnExit.PerformClick())
         Assert.Contains("Do you want exit?", CloseMessageBox())
-        Assert.True(WaitFor(Function() F.IsDisposed And Global.GAME.bat.My.MyProject.Forms.FrmLogin.Visible))
+        AssertEveryGameClosed(Games)
         OnUI(Sub() Global.GAME.bat.My.MyProject.Forms.FrmLogin.Hide())
     End Sub
 End Class

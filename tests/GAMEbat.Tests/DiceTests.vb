@@ -280,20 +280,13 @@ Public Class DiceTests
         OnDice(-1, Sub()
                        OnUI(Sub() Dice.BtnStart_Dice.PerformClick())
                        Assert.True(OnUI(Function() Dice.Visible And Dice.Enabled))
-                       ' 120 Cards counts as open: Exit must stop its loops too.
-                       Dim D As FrmGame_Dice = Dice, Cards As FrmGame_120Cards = OnUI(Function() Forms().FrmGame_120Cards)
-                       GAME_120_CARDS_LOADED = True
-                       IsLogin = True
-                       Try
-                           Raise(D.PbExit, "OnClick", EventArgs.Empty, True)
-                           Assert.Contains("Do you want exit?", CloseMessageBox())
-                           Assert.True(WaitFor(Function() D.IsDisposed))
-                           Assert.False(IsLogin)
-                           Assert.True(D.Prp_StopCurrentTime And D.Prp_StopNextDrawLeftTime And D.DoUntilProcessGetGameOptions)
-                           Assert.True(Cards.Prp_StopCurrentTime And Cards.DoUntilProcessGetGameOptions)
-                       Finally
-                           GAME_120_CARDS_LOADED = False
-                       End Try
                    End Sub)
+        ' Exit, after every game screen was opened by the start buttons.
+        Dim Games As List(Of Form) = OpenEveryGame()
+        Dim D As FrmGame_Dice = Games(0)
+        Raise(D.PbExit, "OnClick", EventArgs.Empty, True)
+        Assert.Contains("Do you want exit?", CloseMessageBox())
+        AssertEveryGameClosed(Games)
+        Assert.True(D.Prp_StopNextDrawLeftTime And D.DoUntilProcessGetGameOptions)
     End Sub
 End Class

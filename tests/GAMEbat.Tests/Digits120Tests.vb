@@ -275,9 +275,10 @@ Public Class Digits120Tests
                      Dim A As FrmResultAnim_120Digits = Application.OpenForms.OfType(Of FrmResultAnim_120Digits).First()
                      Assert.Equal(44, A.DrawNumber)
                      Assert.Equal(Drawing.Color.Red.ToArgb, A.DrawColor.ToArgb)
-                     Raise(A, "OnKeyDown", New KeyEventArgs(Keys.Escape))
                  End Sub)
-            Assert.True(WaitFor(Function() Not Application.OpenForms.OfType(Of FrmResultAnim_120Digits).Any()))
+            ' It holds the result, closes by itself and leaves the screen free.
+            Assert.True(WaitFor(Function() Not Application.OpenForms.OfType(Of FrmResultAnim_120Digits).Any(), 25))
+            Assert.True(F.BeginInvoke(New Action(Sub() Application.DoEvents())).AsyncWaitHandle.WaitOne(2000))
                  End Sub)
     End Sub
 
@@ -304,11 +305,12 @@ Public Class Digits120Tests
             CloseMessageBox(1)
             PostUI(Sub() F.BtnAnyDesk.PerformClick())
             Assert.Contains("AnyDesk has not installed", CloseMessageBox())
-            IsLogin = True
-            PostUI(Sub() F.BtnExit.PerformClick())
+            Shut(F)
+            DEMO_MODE = 0
+            Dim Games As List(Of Form) = OpenEveryGame("120Digits")
+            PostUI(Sub() CType(Games(0), FrmGame_120Digits).BtnExit.PerformClick())
             Assert.Contains("Do you want exit?", CloseMessageBox())
-            Assert.True(WaitFor(Function() F.IsDisposed And Forms.FrmLogin.Visible))
-            Assert.False(IsLogin)
+            AssertEveryGameClosed(Games)
         Finally
             DEMO_MODE = 0
             Shut(F)

@@ -140,6 +140,43 @@ Public Module Harness
     End Function
 
     ''' <summary>
+    ''' Logs in through FrmLogin, opens every game screen but Dear with the start buttons, each one
+    ''' left hidden and disabled as a user leaves it, then goes on by the start buttons of Path.
+    ''' Returns the game screens, the one shown first.
+    ''' </summary>
+    Public Function OpenEveryGame(ParamArray Path() As String) As List(Of Form)
+        Dim Games As Func(Of IEnumerable(Of Form)) = Function() Application.OpenForms.Cast(Of Form).Where(Function(F) F.Name.StartsWith("FrmGame_"))
+        OnUI(Sub()
+                 GAME.bat.My.MyProject.Forms.FrmLogin.Show()
+                 GAME.bat.My.MyProject.Forms.FrmLogin.TbUserName.Text = "1001"
+                 GAME.bat.My.MyProject.Forms.FrmLogin.TbPassword.Text = "1234"
+                 GAME.bat.My.MyProject.Forms.FrmLogin.BtnLogin.PerformClick()
+             End Sub)
+        For Each Game As String In {"DJL", "120Cards", "120Digits", "Pick3", "Dice"}.Concat(Path)
+            OnUI(Sub() CType(Games().Single(Function(F) F.Visible).Controls.Find("BtnStart_" & Game, True)(0), Button).PerformClick())
+            ' As a user does, the next click waits for the screen's countdown to start.
+            WaitFor(Function() Not Labels(Games().Single(Function(F) F.Visible)).Any(Function(L) L.Text = "00:00:00" Or L.Text = "0:00"))
+        Next
+        Return OnUI(Function() Games().OrderBy(Function(F) Not F.Visible).ToList())
+    End Function
+
+    Private Function Labels(ByVal Parent As Control) As IEnumerable(Of Label)
+        Return Parent.Controls.OfType(Of Label).Concat(Parent.Controls.Cast(Of Control).SelectMany(Function(C) Labels(C)))
+    End Function
+
+    ''' <summary>
+    ''' After Exit, answered Yes, on the first of Games: every game screen stopped and closed, and the
+    ''' login screen shown.
+    ''' </summary>
+    Public Sub AssertEveryGameClosed(ByVal Games As List(Of Form))
+        Assert.Equal(6, Games.Count)
+        Assert.True(WaitFor(Function() Games.All(Function(F) F.IsDisposed) And GAME.bat.My.MyProject.Forms.FrmLogin.Visible, 15),
+                    String.Join(", ", Games.Where(Function(F) Not F.IsDisposed).Select(Function(F) F.Name)) & " still open")
+        Assert.True(Games.All(Function(F) CBool(F.GetType().GetField("Prp_StopCurrentTime").GetValue(F))))
+        Assert.False(IsLogin)
+    End Sub
+
+    ''' <summary>
     ''' Logs in through the program's own login call, as FrmLogin does.
     ''' </summary>
     Public Function Login(Optional ByVal User As String = "1001", Optional ByVal Pass As String = "1234") As Boolean

@@ -297,11 +297,12 @@ Public Class Pick3Tests
         Assert.Contains("AnyDesk has not installed", CloseMessageBox())
         OnUI(Sub() F.BtnDebug.PerformClick())
         Assert.False(F.Tb00.Enabled Or F.BtnLPAll.Enabled)
-        ' Exit: every game screen closed, the login screen shown.
-        PostUI(Sub() F.BtnExit.PerformClick())
+        ' Exit, after every game screen was opened: each one closed, the login screen shown.
+        OnUI(Sub() F.Close())
+        Dim Games As List(Of Form) = OpenEveryGame("Pick3")
+        PostUI(Sub() CType(Games(0), FrmGame_Pick3).BtnExit.PerformClick())
         Assert.Contains("Do you want exit?", CloseMessageBox())
-        Assert.True(WaitFor(Function() F.IsDisposed And Forms.FrmLogin.Visible And
-                                      Not Application.OpenForms.OfType(Of FrmGame_Dice).Any()))
+        AssertEveryGameClosed(Games)
     End Sub
 
     <Fact>

@@ -339,26 +339,20 @@ Public Class TwoDigitTests
 
     <Fact>
     Public Sub ExitAsksThenClosesTheOtherGameScreensAndReturnsToTheLogin()
-        Dim F As FrmGame_2Digit = Open()
-        Dim Cards As FrmGame_120Cards = OnUI(Function() Forms.FrmGame_120Cards)
-        GAME_120_CARDS_LOADED = True
-        Try
-            PostUI(Sub() Raise(F, "OnKeyDown", New KeyEventArgs(Keys.X)))
-            Assert.Contains("Do you want exit?", Answer("No"))
-            Assert.True(OnUI(Function() F.Visible), "visible")
-            Assert.True(IsLogin, "login")
-            PostUI(Sub() F.BtnExit.PerformClick())
-            Answer("Yes")
-            Assert.True(WaitFor(Function() F.IsDisposed), "disposed")
-            Assert.True(OnUI(Function() Forms.FrmLogin.Visible), "login shown")
-            Assert.False(IsLogin)
-            Assert.True(Cards.Prp_StopCurrentTime And Cards.Prp_StopNextDrawLeftTime And Cards.DoUntilProcessGetGameOptions)
-        Finally
-            GAME_120_CARDS_LOADED = False
-            OnUI(Sub()
-                     Cards.Dispose()
-                     Forms.FrmLogin.Hide()
-                 End Sub)
-        End Try
+        Dim Games As List(Of Form) = OpenEveryGame("2Digit")
+        Dim F As FrmGame_2Digit = Games(0)
+        PostUI(Sub() Raise(F, "OnKeyDown", New KeyEventArgs(Keys.X)))
+        Assert.Contains("Do you want exit?", Answer("No"))
+        Assert.True(OnUI(Function() F.Visible), "visible")
+        Assert.True(IsLogin, "login")
+        PostUI(Sub() F.BtnExit.PerformClick())
+        Answer("Yes")
+        AssertEveryGameClosed(Games)
+        ' Logged in again: a new 2 Digit screen, its clock running.
+        Dim Again As FrmGame_2Digit = Open()
+        Assert.NotSame(F, Again)
+        Dim Clock As String = OnUI(Function() Again.LbTime.Text)
+        Assert.True(WaitFor(Function() Again.LbTime.Text <> Clock, 3))
+        Shut(Again)
     End Sub
 End Class
