@@ -585,7 +585,9 @@ Public Class FrmGame_Dice
                     Exit For
                 End If
             Next
-            DgvResult_Dice.FirstDisplayedScrollingRowIndex = DgvResult_Dice.Rows.Count - 1
+            ' Mono keeps the rows in place when FirstDisplayedScrollingRowIndex is set; making the last
+            ' row current scrolls it into view.
+            DgvResult_Dice.CurrentCell = DgvResult_Dice(0, DgvResult_Dice.Rows.Count - 1)
         Catch Ex As Exception
             MsgBox("Failed to process Results " & Ex.Message, vbCritical)
         End Try

@@ -411,7 +411,9 @@ Partial Public Class FrmGame_Pick3
                 ResultCount += 1
                 resIndex += 1
             Loop
-            PnlResultPanelContainer.ScrollControlIntoView(TopCenterVisibleControl)
+            ' Mono's ScrollControlIntoView misplaces a control inside the inner panel, so the panel is
+            ' scrolled to bring that time label to the middle of the view.
+            If TopCenterVisibleControl IsNot Nothing Then PnlResultPanelContainer.AutoScrollPosition = New Point(0, TopCenterVisibleControl.Top - PnlResultPanelContainer.ClientSize.Height \ 2)
         Catch ex As Exception
             MsgBox("Failed to process Results " & ex.Message, MsgBoxStyle.Critical)
         End Try

@@ -229,6 +229,8 @@ Public Class FrmLogin_Dear
             ' The account is remembered only after the server accepts it, so a mistyped email is
             ' never saved; the file is overwritten, not appended.
             SaveUser(_loginEmail)
+            ' Dear's receipt names the shop by the retailer's sign-in.
+            RetEmail = _loginEmail
             Me.DialogResult = Windows.Forms.DialogResult.OK
         Else
             Dim msg As String = API.Prp_LastError

@@ -63,13 +63,16 @@ Public Class FrmPrint
             Y += 105
         End If
         Dim LineHeight As Single = Prp_Font.GetHeight(e.Graphics)
+        ' A line wider than the receipt goes on over as many lines as it needs.
+        Dim Width As Single = e.PageBounds.Width - 10
         While Prp_LineIndex <= UBound(Prp_Lines)
-            If Y + LineHeight > e.MarginBounds.Bottom + e.MarginBounds.Top Then
+            Dim Height As Single = Math.Max(LineHeight, e.Graphics.MeasureString(Prp_Lines(Prp_LineIndex), Prp_Font, CInt(Width)).Height)
+            If Y + Height > e.MarginBounds.Bottom + e.MarginBounds.Top Then
                 e.HasMorePages = True
                 Return
             End If
-            e.Graphics.DrawString(Prp_Lines(Prp_LineIndex), Prp_Font, Brushes.Black, 5, Y)
-            Y += LineHeight
+            e.Graphics.DrawString(Prp_Lines(Prp_LineIndex), Prp_Font, Brushes.Black, New RectangleF(5, Y, Width, Height))
+            Y += Height
             Prp_LineIndex += 1
         End While
         e.HasMorePages = False

@@ -18,7 +18,6 @@ if [ -z "$DISPLAY" ]; then
 fi
 trap 'kill $pids 2>/dev/null' EXIT
 cd "$app"
-export MONO_IOMAP=all
 export FONTCONFIG_FILE="$root/stubs/fonts.conf"
 mono GAME.bat.exe || true
 while pgrep -f "^[^ ]*mono[^ ]* [^ ]*GAME\.bat\.exe$" >/dev/null; do sleep 1; done

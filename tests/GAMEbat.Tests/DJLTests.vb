@@ -168,6 +168,19 @@ Public Class DJLTests
             Click(F.BtnClear)
             Assert.Equal("0", OnUI(Function() F.LbTicket.Text))
             Assert.Equal(0, OnUI(Function() {F.DgvSeries5, F.DgvSeries10_1, F.DgvSeries10_2}.Sum(Function(g) g.Rows.Cast(Of DataGridViewRow).Count(Function(r) r.Cells(2).Value = "√"))))
+
+            ' Five tickets: their numbers go on over more lines, none past the receipt's right edge.
+            Printed.UnionWith(IO.Directory.GetFiles(Folder))
+            For Row As Integer = 0 To 4
+                Tick(F, F.DgvSeries5, Row)
+            Next
+            OnUI(Sub()
+                     F.BtnPrint.Enabled = True
+                     F.GetType().GetMethod("FrmGame_KeyDown", Flags).Invoke(F, {F, New KeyEventArgs(Keys.F12)})
+                 End Sub)
+            Using Page As New Drawing.Bitmap(IO.Directory.GetFiles(Folder).Single(Function(n) Not Printed.Contains(n)))
+                Assert.True(Enumerable.Range(0, Page.Height).All(Function(y) Enumerable.Range(396, 4).All(Function(x) Page.GetPixel(x, y).GetBrightness >= 0.5)))
+            End Using
         Finally
             Close(F)
         End Try

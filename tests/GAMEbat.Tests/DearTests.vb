@@ -183,7 +183,7 @@ Public Class DearTests
                      Assert.Equal("₹0", G.LbTotal.Text)
                  End Sub)
             Dim Receipt() As String = OnUI(Function() Forms().FrmPrint.Prp_Lines)
-            Assert.Equal({"8:00 PM", Numbers, "Total: Rs. 210"}, {Receipt(3), Receipt(6), Receipt(8)})
+            Assert.Equal({Email, "8:00 PM", Numbers, "Total: Rs. 210"}, {Receipt(0), Receipt(3), Receipt(6), Receipt(8)})
             Assert.Matches("^\d{8,}$", Receipt(7))
                  End Sub)
     End Sub

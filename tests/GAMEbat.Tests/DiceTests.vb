@@ -262,6 +262,8 @@ Public Class DiceTests
                                                                     End Function), "countdown")
                                                 Draw(N + 2, "6,1,6,2,6,3")
                                                 Assert.True(WaitFor(Function() Dice.DgvResult_Dice.Rows.Count = (N + 2) * 3), "rows")
+                                                ' The newest result is scrolled into view.
+                                                Assert.True(WaitFor(Function() Dice.DgvResult_Dice.Rows((N + 2) * 3 - 1).Displayed), "shown")
                                                 Dim Anim As FrmResultAnim_Dice = Nothing
                                                 Assert.True(WaitFor(Function()
                                                                         Anim = Application.OpenForms.OfType(Of FrmResultAnim_Dice).FirstOrDefault()

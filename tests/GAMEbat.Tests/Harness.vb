@@ -165,6 +165,13 @@ Public Module Harness
     End Function
 
     ''' <summary>
+    ''' True when Box, in a results panel, lies wholly within the part its scrolling container shows.
+    ''' </summary>
+    Public Function InView(ByVal Box As Control) As Boolean
+        Return OnUI(Function() Box.Top + Box.Parent.Top >= 0 And Box.Bottom + Box.Parent.Top <= Box.Parent.Parent.ClientSize.Height)
+    End Function
+
+    ''' <summary>
     ''' After Exit, answered Yes, on the first of Games: every game screen stopped and closed, and the
     ''' login screen shown.
     ''' </summary>

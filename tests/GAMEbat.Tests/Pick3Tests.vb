@@ -255,9 +255,11 @@ Public Class Pick3Tests
         Dim Latest As Integer = Game.LatestDrawn()
         Dim Box As TextBox = OnUI(Function() F.PnlResultPanel.Controls("TbResult" & Latest))
         ' Update Result reads the results again.
+        Assert.True(InView(Box), "in view")
         Game.Result(Latest)("datanumber") = "321"
         OnUI(Sub() F.BtnUpdateResult.PerformClick())
         Assert.Equal("321", Box.Text)
+        Assert.True(InView(Box), "in view after Update Result")
         ' The server counts a draw more than the screen: the screen fetches it and plays it.
         Game.Result(Latest)("datanumber") = "654"
         Game.Result(Latest)("color") = "Blue"
@@ -265,6 +267,7 @@ Public Class Pick3Tests
         Assert.True(WaitFor(Function() Box.Text = "654" And Application.OpenForms.OfType(Of FrmResultAnim_Pick3).Any()))
         Dim Anim As FrmResultAnim_Pick3 = OnUI(Function() Application.OpenForms.OfType(Of FrmResultAnim_Pick3).First())
         Assert.Equal(654, Anim.DrawNumber)
+        Assert.True(InView(Box), "in view after the draw")
         Assert.Equal(Drawing.Color.Blue, Anim.DrawColor)
         Assert.Equal(Game.SlotTime(Latest).TimeOfDay, Anim.DrawTime.TimeOfDay)
         OnUI(Sub() Raise(Anim, "OnKeyDown", New KeyEventArgs(Keys.Escape)))

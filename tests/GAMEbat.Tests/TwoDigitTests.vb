@@ -303,6 +303,7 @@ Public Class TwoDigitTests
             SetDraw(Latest + 1, "77")
             OnUI(Sub() F.BtnUpdateResult.PerformClick())
             Assert.Equal("77", OnUI(Function() F.PnlResultPanel.Controls("TbResult" & (Latest + 1)).Text))
+            Assert.True(InView(OnUI(Function() F.PnlResultPanel.Controls("TbResult" & (Latest + 1)))))
             Dim Anim As FrmResultAnim_2Digit = Nothing
             Assert.True(WaitFor(Function()
                                     Anim = Application.OpenForms.OfType(Of FrmResultAnim_2Digit).FirstOrDefault(Function(a) a.Visible)
