@@ -76,6 +76,8 @@ Public Class FrmHome
         End If
         'Close Games
         If GAME_2DIGIT_LOADED Then
+            ' A start button leaves it disabled, and under Mono a disabled form ignores Close.
+            My.Forms.FrmGame_2Digit.Enabled = True
             My.Forms.FrmGame_2Digit.Close()
         End If
         If GAME_DEAR_LOADED = True Then

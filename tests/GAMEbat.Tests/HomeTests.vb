@@ -60,15 +60,16 @@ Public Class HomeTests
 
     <Fact>
     Public Sub QuitClosesTheOpenGameScreensAndEndsTheProgram()
-        Assert.True(Login())
+        ' Every game screen opened by the start buttons, the home screen shown as Dear's Exit does.
+        Dim Games As List(Of Form) = OpenEveryGame("2Digit", "DJL")
         Dim Closed As Boolean = False
         OnUI(Sub()
-                 Forms.FrmGame_2Digit.Show()
                  AddHandler Forms.FrmGame_2Digit.FormClosed, Sub() Closed = True
                  Forms.FrmHome.Show()
                  Forms.FrmHome.BtnQuit.PerformClick()
              End Sub)
         Assert.True(WaitForExit())
         Assert.True(Closed)
+        Assert.True(Games.All(Function(F) CBool(F.GetType().GetField("Prp_StopCurrentTime").GetValue(F))))
     End Sub
 End Class
