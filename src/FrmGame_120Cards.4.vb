@@ -315,9 +315,7 @@ Partial Public Class FrmGame_120Cards
                 TabIndex += 1
                 i += 1
             End While
-            ' Mono's ScrollControlIntoView misplaces a control inside the inner panel, so the panel is
-            ' scrolled to bring that time label to the middle of the view.
-            If LastScroolControl IsNot Nothing Then PnlResultPanelContainer.AutoScrollPosition = New Point(0, LastScroolControl.Top - PnlResultPanelContainer.ClientSize.Height \ 2)
+            ScrollToMiddle(PnlResultPanelContainer, LastScroolControl)
         Catch ex As Exception
             MsgBox("Failed to process Results " + ex.Message, MsgBoxStyle.Critical)
         End Try

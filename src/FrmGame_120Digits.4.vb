@@ -278,9 +278,7 @@ Partial Public Class FrmGame_120Digits
 
                 ResultIndex += 1
             Next
-            ' Mono's ScrollControlIntoView misplaces a control inside the inner panel, so the panel is
-            ' scrolled to bring that time label to the middle of the view.
-            If LastControl IsNot Nothing Then PnlResultPanelContainer.AutoScrollPosition = New Point(0, LastControl.Top - PnlResultPanelContainer.ClientSize.Height \ 2)
+            ScrollToMiddle(PnlResultPanelContainer, LastControl)
         Catch ex As Exception
             MsgBox("Failed to process Results " & ex.Message, MsgBoxStyle.Critical)
         End Try

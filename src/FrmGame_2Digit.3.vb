@@ -723,9 +723,7 @@ Partial Public Class FrmGame_2Digit
                 totalCount += 1
             Next
 
-            ' Mono's ScrollControlIntoView misplaces a control inside the inner panel, so the panel is
-            ' scrolled to bring that time label to the middle of the view.
-            If ScrollFirstVisibleObj IsNot Nothing Then PnlResultPanelContainer.AutoScrollPosition = New Point(0, ScrollFirstVisibleObj.Top - PnlResultPanelContainer.ClientSize.Height \ 2)
+            ScrollToMiddle(PnlResultPanelContainer, ScrollFirstVisibleObj)
         Catch ex As Exception
             MsgBox("Failed to process Results " & ex.Message, MsgBoxStyle.Critical)
         End Try

@@ -411,9 +411,7 @@ Partial Public Class FrmGame_Pick3
                 ResultCount += 1
                 resIndex += 1
             Loop
-            ' Mono's ScrollControlIntoView misplaces a control inside the inner panel, so the panel is
-            ' scrolled to bring that time label to the middle of the view.
-            If TopCenterVisibleControl IsNot Nothing Then PnlResultPanelContainer.AutoScrollPosition = New Point(0, TopCenterVisibleControl.Top - PnlResultPanelContainer.ClientSize.Height \ 2)
+            ScrollToMiddle(PnlResultPanelContainer, TopCenterVisibleControl)
         Catch ex As Exception
             MsgBox("Failed to process Results " & ex.Message, MsgBoxStyle.Critical)
         End Try

@@ -72,4 +72,13 @@ Module ModHelpers
         End Using
         Return Result
     End Function
+
+    ''' <summary>
+    ''' Scrolls a results panel so that Target, a control inside its inner panel, stands in the middle
+    ''' of the view; Nothing (no draw pending) leaves it where it is. Mono's ScrollControlIntoView
+    ''' moves such a control further away with each call.
+    ''' </summary>
+    Public Sub ScrollToMiddle(ByVal Container As ScrollableControl, ByVal Target As Control)
+        If Target IsNot Nothing Then Container.AutoScrollPosition = New Point(0, Target.Top - Container.ClientSize.Height \ 2)
+    End Sub
 End Module
