@@ -15,7 +15,7 @@ Partial Public Class FrmGame_120Cards
         Lbresulttm.Text = resulttm_120Cards
 
         ' The jpg is loaded after the png, so it wins when both files exist.
-        If IO.File.Exists("Images/background.png") Then
+        If IO.File.Exists("Images/background.png") AndAlso Not IO.File.Exists("Images/background.jpg") Then
             Me.BackgroundImage = Image.FromFile("Images/background.png")
         End If
         If IO.File.Exists("Images/background.jpg") Then
@@ -226,6 +226,7 @@ Partial Public Class FrmGame_120Cards
         Prp_UpdateBalanceInfo = False
         If BuyValuesAPI Is Nothing Then
             MsgBox("Please place your Bet.", vbExclamation)
+            Prp_UpdateBalanceInfo = True
         Else
             Dim EndTime As New Date(Now.Year, Now.Month, Now.Day, 23, 57, 0) ' HH:MM:SS
             Dim Diffrence As TimeSpan = EndTime - Now
@@ -235,9 +236,9 @@ Partial Public Class FrmGame_120Cards
             ' For example, at 20:57 there are 10800 s left, so the index is 150 - 30 = 120.
             ' Ceiling rounds a part-way interval up to the coming draw.
             Dim AdvDrawNextIndex As Integer = CInt(Math.Ceiling(150 - (SecondsLeft / 360)))
-            ' Before the first draw of the day the result is negative, so the index is clamped to
-            ' 1.
-            If AdvDrawNextIndex < 0 Then AdvDrawNextIndex = 1
+            ' Before the first draw of the day the result is zero or negative, so the index is
+            ' clamped to 1.
+            If AdvDrawNextIndex < 1 Then AdvDrawNextIndex = 1
             ' Combo entries from index 7 on are later single draws, each one slot further: index 8
             ' starts two draws ahead.
             If CbDrawTime.SelectedIndex >= 7 Then
