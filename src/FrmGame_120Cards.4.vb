@@ -178,7 +178,7 @@ Partial Public Class FrmGame_120Cards
     ''' The ProcessCurrentTime loop ends only when Prp_StopCurrentTime is set.
     ''' </summary>
     Private Sub StartProcessCurrentTime()
-        Prp_StopNextDrawLeftTime = False
+        Prp_StopCurrentTime = False
         ' Create a new thread to process the current time.
         Dim oThread As New System.Threading.Thread(
             AddressOf ProcessCurrentTime)
@@ -286,7 +286,7 @@ Partial Public Class FrmGame_120Cards
                     If UBound(tb) > -1 Then
                         Dim lbbonus As Label = tb(0)
                         ' The bonus label is hidden and reset to 0 when datax is empty or zero.
-                        If ResultLists(i).datax <> "" And ResultLists(i).datax <> 0 Then
+                        If ResultLists(i).datax <> "" AndAlso ResultLists(i).datax <> 0 Then
                             lbbonus.Text = ResultLists(i).datax
                             lbbonus.Visible = True
                         Else
@@ -353,7 +353,7 @@ Partial Public Class FrmGame_120Cards
     ''' <summary>
     ''' Titles are numbered across suits as i + 1 + CardPanelIndex × 30. Index 0 covers 01-30 and
     ''' index 3 covers 91-120; e.g. index 2, box 4 gives 65. Each entry ends with a comma, and the
-    ''' value is the raw box text, not the Val result.
+    ''' value is the box text's numeric value.
     ''' </summary>
     Private Function GetDigitsAndValuesForAPI(CardPanelIndex As Integer, CardPanel As Panel) As String
         Dim str As String = ""
@@ -364,7 +364,7 @@ Partial Public Class FrmGame_120Cards
             If Tb.Length > 0 Then
                 Dim TbDigit As TextBox = Tb(0)
                 If Val(TbDigit.Text) > 0 Then
-                    str = str + "{#title#:#" + Format(i + 1 + CardPanelIndex * 30, "00") + "#,#value#:#" + TbDigit.Text + "#,#card#:#" + CardPanel.Tag.ToLower + "#},"
+                    str = str + "{#title#:#" + Format(i + 1 + CardPanelIndex * 30, "00") + "#,#value#:#" + Val(TbDigit.Text).ToString(System.Globalization.CultureInfo.InvariantCulture) + "#,#card#:#" + CardPanel.Tag.ToLower + "#},"
                 End If
             End If
         Next
