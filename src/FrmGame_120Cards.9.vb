@@ -267,6 +267,7 @@ Partial Public Class FrmGame_120Cards
     Private Sub BtnStart_Dear_Click(sender As Object, e As EventArgs) Handles BtnStart_Dear.Click
         Dim frmLogin As New FrmLogin_Dear()
         Dim Result = frmLogin.ShowDialog()
+        frmLogin.Dispose()
 
         If Result = Windows.Forms.DialogResult.OK Then
             Enabled = False
