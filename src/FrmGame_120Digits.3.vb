@@ -18,7 +18,7 @@ Partial Public Class FrmGame_120Digits
         LbPhone.Text = ContactPhone_120Digit
 
         Lbresulttm.Text = resulttm_120Digit
-        If File.Exists("Images/background.png") Then
+        If File.Exists("Images/background.png") AndAlso Not File.Exists("Images/background.jpg") Then
             Me.BackgroundImage = Image.FromFile("Images/background.png")
         End If
         ' If both background files exist, the jpg replaces the png.
@@ -248,9 +248,9 @@ Partial Public Class FrmGame_120Digits
         Dim drawId As Integer = Math.Ceiling(150 - (drawSecond / 360))
 
 
-        ' A result below zero, from a time long before the first draw of the day, is raised to
+        ' A result below one, from a time before the first draw of the day, is raised to
         ' draw 1.
-        If drawId < 0 Then
+        If drawId < 1 Then
             drawId = 1
         End If
         ' Entries from index 7 on are later single draws, each one draw further.
@@ -312,6 +312,7 @@ Partial Public Class FrmGame_120Digits
         ClearDigitsValues()
 
 OnErrGoTo:
+        Prp_UpdateBalanceInfo = True
 
         ' After a sale, choosing one of the first six entries puts the box back on the next draw
         ' time.
