@@ -151,7 +151,7 @@ Partial Public Class FrmGame_120Digits
     End Sub
 
     Private Sub StartProcessCurrentTime()
-        Prp_StopNextDrawLeftTime = False
+        Prp_StopCurrentTime = False
         ' This loop ends only when Prp_StopCurrentTime is True. As a foreground thread it keeps
         ' the process alive until then.
         Dim StartProcessCurrentTimeThread As New Thread(New ThreadStart(AddressOf ProcessCurrentTime))
@@ -227,7 +227,7 @@ Partial Public Class FrmGame_120Digits
                             Else
                                 Dim FoundedControl2 As Control()
                                 Dim Tb2 As TextBox
-                                Dim Name2 As Object = "TbResult" & (ResultIndex + 1).ToString
+                                Dim Name2 As Object = "TbResult" & (ResultIndex).ToString
 
                                 FoundedControl2 = PnlResultPanel.Controls.Find(Name2, False)
 
@@ -314,10 +314,10 @@ Partial Public Class FrmGame_120Digits
                 Tb = DirectCast(FoundedControl(0), TextBox)
                 If Val(Tb.Text) > 0 Then
                     ' Title numbers continue across cards at 60 per card, so cell 00 on card index
-                    ' 1 becomes 61. The value is the raw text with no multiplier applied, and
+                    ' 1 becomes 61. The value is the text's numeric value with no multiplier, and
                     ' every entry ends with a comma, including the last.
                     GetDigitsAndValuesForAPI += "{#title#:#" + Format(Num + 1 + (CardPanelIndex * 60), "00") +
-                        "#,#value#:#" + Tb.Text + "#,#card#:#" + CardPanel.Tag.ToLower + "#},"
+                        "#,#value#:#" + Val(Tb.Text).ToString(System.Globalization.CultureInfo.InvariantCulture) + "#,#card#:#" + CardPanel.Tag.ToLower + "#},"
                 End If
             End If
         Next
