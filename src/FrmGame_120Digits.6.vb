@@ -59,7 +59,6 @@ Partial Public Class FrmGame_120Digits
                     End If
                 Next
             Next
-            Call CalTotalTickets()
         Else
             ' The first pick is recorded before the loop so the redraw check can never repeat it.
             list.Add(num * 60 + ticket)
@@ -81,8 +80,8 @@ Partial Public Class FrmGame_120Digits
                 Loop
                 list.Add(num * 60 + ticket)
             Next
-            Call CalTotalTickets()
         End If
+        Call CalTotalTickets()
         Exit Sub
 
     End Sub
@@ -336,6 +335,7 @@ Partial Public Class FrmGame_120Digits
             FrmGame_Dear.Enabled = True
             Me.Hide()
         End If
+        frmLogin.Dispose()
 
     End Sub
 
