@@ -69,10 +69,10 @@ Partial Public Class FrmGame_2Digit
         Me.Text = Title_2Digit
         If System.IO.File.Exists("Images/Jlogo.png") Then
             PbLogo.ImageLocation = "Images/Jlogo.png"
+            PbLogo.Load()
         End If
-        PbLogo.Load()
         LbPhone.Text = ContactPhone_2Digit
-        If System.IO.File.Exists("Images/background.png") Then
+        If System.IO.File.Exists("Images/background.png") AndAlso Not System.IO.File.Exists("Images/background.jpg") Then
             Me.BackgroundImage = Image.FromFile("Images/background.png")
         End If
         ' This check runs after the png one, so when both files exist the jpg becomes the
