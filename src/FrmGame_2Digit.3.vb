@@ -37,7 +37,7 @@ Partial Public Class FrmGame_2Digit
         End If
 
         ' The button stays disabled while the sale is sent, so a second click cannot submit it
-        ' again. It is enabled again at the end of this method.
+        ' again. It is enabled again before this method returns.
         BtnPrint.Enabled = False
         DrawCount = 1
         Barcode = Nothing
@@ -52,6 +52,7 @@ Partial Public Class FrmGame_2Digit
         ' text.
         If Values = "Max over" Then
             MsgBox("Max over", MsgBoxStyle.Exclamation)
+            BtnPrint.Enabled = True
             Exit Sub
         End If
 
@@ -62,10 +63,12 @@ Partial Public Class FrmGame_2Digit
         'Check qty
         If ValuesForAPI = "" Then
             MsgBox("Please place your Bet.", MsgBoxStyle.Exclamation)
+            Prp_UpdateBalanceInfo = True
         Else
             ' Bets with Qty over 90 are refused before anything is sent.
             If Qty > 90 Then
                 MsgBox("Not Allowed!", MsgBoxStyle.Exclamation)
+                Prp_UpdateBalanceInfo = True : BtnPrint.Enabled = True
                 Exit Sub
             End If
 
@@ -552,7 +555,7 @@ Partial Public Class FrmGame_2Digit
     End Sub
 
     Private Sub StartProcessCurrentTime()
-        Prp_StopNextDrawLeftTime = False
+        Prp_StopCurrentTime = False
         Dim ProcessCurrentTimeThread As New Thread(AddressOf ProcessCurrentTime)
         ProcessCurrentTimeThread.Start()
     End Sub
@@ -625,7 +628,7 @@ Partial Public Class FrmGame_2Digit
                             If ResultLists(i).color <> Nothing Then
                                 textS.ForeColor = Color.FromName(ResultLists(i).color)
                             Else
-                                Dim TextBoxNameOne As Object = "TbResult" & (totalCount + 1).ToString
+                                Dim TextBoxNameOne As Object = "TbResult" & totalCount.ToString
                                 Dim TextBoxControlsOne() As Control = PnlResultPanel.Controls.Find(TextBoxNameOne, False)
                                 If TextBoxControlsOne IsNot Nothing Then
                                     If UBound(TextBoxControlsOne) > -1 Then
@@ -671,7 +674,6 @@ Partial Public Class FrmGame_2Digit
                             ' The tag marks a label last drawn as a double bonus, and this puts it
                             ' back to the plain bonus image.
                             If labelBonus.Image.Tag = "dobule_bonus" Then
-                                labelBonus.Left += 36
                                 labelBonus.Image = My.Resources.game_bonus
                                 labelBonus.ForeColor = Color.Black
 
