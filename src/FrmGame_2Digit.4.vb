@@ -11,6 +11,7 @@ Partial Public Class FrmGame_2Digit
         Dim MyReturnSTR As String = "" 'สตริงที่ให้คืนรูปแบบ '0001-50;1123-25;'
         Dim ArrC() As Control
         Dim I As Integer
+        Dim Added(99) As Double
         For I = 0 To 99
             ' Passing False searches only the form's direct children, so a box inside a panel is
             ' not found.
@@ -25,10 +26,16 @@ Partial Public Class FrmGame_2Digit
                     InputsFilled += 1
                     If CalledFromBuy Then
                         ' The cap check uses the quantity before the multiplier. Returning here
-                        ' keeps the additions already made to max_digits_draw for lower numbers in
-                        ' this pass, and the tally carries across later buy calls.
-                        If (max_digits_draw(I) + Val(Tb.Text)) > ModGlobal_2Digit.max_digits Then Return "Max over"
+                        ' first takes back the additions already made to max_digits_draw for lower
+                        ' numbers in this pass, and the tally carries across later buy calls.
+                        If (max_digits_draw(I) + Val(Tb.Text)) > ModGlobal_2Digit.max_digits Then
+                            For J As Integer = 0 To I - 1
+                                max_digits_draw(J) -= Added(J)
+                            Next
+                            Return "Max over"
+                        End If
                         max_digits_draw(I) += Val(Tb.Text)
+                        Added(I) = Val(Tb.Text)
                     End If
                 End If
             End If
@@ -47,9 +54,9 @@ Partial Public Class FrmGame_2Digit
             If ArrC.Length > 0 Then
                 Dim Tb As Windows.Forms.TextBox = CType(ArrC(0), System.Windows.Forms.TextBox)
                 If Val(Tb.Text) > 0 Then
-                    ' The title comes from Tag rather than I, and the value is the raw text with
-                    ' no multiplier. Each # becomes a quote below.
-                    MyReturnSTR += "{#title#:#" + CInt(Tb.Tag).ToString("D2") + "#,#value#:#" & Tb.Text & "#},"
+                    ' The title comes from Tag rather than I, and the value is the text's numeric
+                    ' value with no multiplier. Each # becomes a quote below.
+                    MyReturnSTR += "{#title#:#" + CInt(Tb.Tag).ToString("D2") + "#,#value#:#" & Val(Tb.Text).ToString(System.Globalization.CultureInfo.InvariantCulture) & "#},"
                 End If
             End If
         Next
