@@ -485,12 +485,9 @@ Partial Public Class FrmGame_2Digit
             FrmGame_Dear.Enabled = True
             Me.Hide()
         End If
+        FrmDear.Dispose()
     End Sub
     Private Sub BtnLogoDownload_Click(sender As Object, e As EventArgs) Handles BtnLogoDownload.Click
-        Me.Enabled = False
-        FrmGame_Dear.Show()
-        FrmGame_Dear.Focus()
-        FrmGame_Dear.Enabled = True
-        Me.Hide()
+        BtnStart_Dear_Click(sender, e)
     End Sub
 End Class
