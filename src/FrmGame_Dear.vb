@@ -120,13 +120,17 @@ Public Class FrmGame_Dear
                     path.AddArc(r.Right - cr, r.Bottom - cr, cr, cr, 0, 90)
                     path.AddArc(r.X, r.Bottom - cr, cr, cr, 90, 90)
                     path.CloseAllFigures()
-                    ev.Graphics.FillPath(New SolidBrush(Color.FromArgb(120, 80, 220)), path)
+                    Dim badgeBrush As New SolidBrush(Color.FromArgb(120, 80, 220))
+                    ev.Graphics.FillPath(badgeBrush, path)
+                    badgeBrush.Dispose() : path.Dispose()
                     ' Draw row number
                     Dim sf As New StringFormat()
                     sf.Alignment = StringAlignment.Center
                     sf.LineAlignment = StringAlignment.Center
-                    ev.Graphics.DrawString(rowNum.ToString(), New Font("Arial", 15, FontStyle.Bold),
+                    Dim badgeFont As New Font("Arial", 15, FontStyle.Bold)
+                    ev.Graphics.DrawString(rowNum.ToString(), badgeFont,
                                            Brushes.White, New RectangleF(0, 0, pnl.Width, pnl.Height), sf)
+                    badgeFont.Dispose() : sf.Dispose()
                 End Sub
         Next
 
@@ -313,7 +317,7 @@ Public Class FrmGame_Dear
     ' =======================================================================
 
     Private Function RowIsComplete(ByVal rowIdx As Integer) As Boolean
-        Return AllDigitBoxes(rowIdx).Text.Length = 5
+        Return AllDigitBoxes(rowIdx).Text.Length = 5 AndAlso AllDigitBoxes(rowIdx).Text.All(Function(ch) ch >= "0"c AndAlso ch <= "9"c)
     End Function
 
 
@@ -422,11 +426,16 @@ Public Class FrmGame_Dear
         Dim titleFont As New Font("Microsoft Sans Serif", 12, FontStyle.Bold)
         Dim titleSF As New StringFormat()
         titleSF.Alignment = StringAlignment.Center
-        g.DrawString("PRIZE STRUCTURE", titleFont, New SolidBrush(Color.FromArgb(200, 160, 255)),
-                     New RectangleF(0, 8, W, 28), titleSF)
+        Using titleBrush As New SolidBrush(Color.FromArgb(200, 160, 255))
+            g.DrawString("PRIZE STRUCTURE", titleFont, titleBrush,
+                         New RectangleF(0, 8, W, 28), titleSF)
+        End Using
+        titleFont.Dispose() : titleSF.Dispose()
 
         ' thin separator below title
-        g.DrawLine(New Pen(Color.FromArgb(80, 60, 140), 1), 8, 40, W - 8, 40)
+        Using titlePen As New Pen(Color.FromArgb(80, 60, 140), 1)
+            g.DrawLine(titlePen, 8, 40, W - 8, 40)
+        End Using
 
         ' Each prize row occupies equal height
         Dim rowH As Integer = CInt((pnl.Height - 45) / 5)
@@ -438,47 +447,63 @@ Public Class FrmGame_Dear
 
             ' 1st prize row gets a highlighted background
             If i = 0 Then
-                g.FillRectangle(New SolidBrush(Color.FromArgb(40, 255, 190, 0)), 4, yTop, W - 8, rowH - 2)
+                Using hlBrush As New SolidBrush(Color.FromArgb(40, 255, 190, 0))
+                    g.FillRectangle(hlBrush, 4, yTop, W - 8, rowH - 2)
+                End Using
             End If
 
             ' Ball (big filled circle with number)
             Dim ballY As Integer = yTop + CInt((rowH - 52) / 2)
-            g.FillEllipse(New SolidBrush(c), 8, ballY, 52, 52)
+            Using ballBrush As New SolidBrush(c)
+                g.FillEllipse(ballBrush, 8, ballY, 52, 52)
+            End Using
 
             Dim ballSF As New StringFormat()
             ballSF.Alignment = StringAlignment.Center
             ballSF.LineAlignment = StringAlignment.Center
-            g.DrawString((i + 1).ToString(),
-                         New Font("Arial", 18, FontStyle.Bold),
-                         Brushes.White,
-                         New RectangleF(8, ballY, 52, 52), ballSF)
+            Using ballFont As New Font("Arial", 18, FontStyle.Bold)
+                g.DrawString((i + 1).ToString(),
+                             ballFont,
+                             Brushes.White,
+                             New RectangleF(8, ballY, 52, 52), ballSF)
+            End Using
+            ballSF.Dispose()
 
             ' Rank label
-            g.DrawString(rankLabels(i),
-                         New Font("Microsoft Sans Serif", 10, FontStyle.Bold),
-                         New SolidBrush(c),
-                         New PointF(68, yTop + 10))
+            Using rankFont As New Font("Microsoft Sans Serif", 10, FontStyle.Bold), rankBrush As New SolidBrush(c)
+                g.DrawString(rankLabels(i),
+                             rankFont,
+                             rankBrush,
+                             New PointF(68, yTop + 10))
+            End Using
 
             ' Match description
-            g.DrawString(matchDesc(i),
-                         New Font("Microsoft Sans Serif", 8, FontStyle.Regular),
-                         New SolidBrush(Color.FromArgb(160, 160, 185)),
-                         New PointF(68, yTop + 30))
+            Using descFont As New Font("Microsoft Sans Serif", 8, FontStyle.Regular), descBrush As New SolidBrush(Color.FromArgb(160, 160, 185))
+                g.DrawString(matchDesc(i),
+                             descFont,
+                             descBrush,
+                             New PointF(68, yTop + 30))
+            End Using
 
             ' Prize amount (right-aligned)
             Dim amtStr As String = "₹" & String.Format("{0:N0}", PrizeAmounts_Dear(i))
             Dim amtSF As New StringFormat()
             amtSF.Alignment = StringAlignment.Far
             amtSF.LineAlignment = StringAlignment.Center
-            g.DrawString(amtStr,
-                         New Font("Microsoft Sans Serif", 13, FontStyle.Bold),
-                         New SolidBrush(Color.FromArgb(255, 210, 60)),
-                         New RectangleF(68, yTop + 48, W - 76, 28), amtSF)
+            Using amtFont As New Font("Microsoft Sans Serif", 13, FontStyle.Bold), amtBrush As New SolidBrush(Color.FromArgb(255, 210, 60))
+                g.DrawString(amtStr,
+                             amtFont,
+                             amtBrush,
+                             New RectangleF(68, yTop + 48, W - 76, 28), amtSF)
+            End Using
+            amtSF.Dispose()
 
             ' Separator (not below last row)
             If i < 4 Then
-                g.DrawLine(New Pen(Color.FromArgb(60, 50, 110), 1),
-                           8, yTop + rowH - 1, W - 8, yTop + rowH - 1)
+                Using rowPen As New Pen(Color.FromArgb(60, 50, 110), 1)
+                    g.DrawLine(rowPen,
+                               8, yTop + rowH - 1, W - 8, yTop + rowH - 1)
+                End Using
             End If
         Next
     End Sub
@@ -559,9 +584,12 @@ Public Class FrmGame_Dear
                 LbTimeLeft.Text = "Closed"
                 LbTimeLeft.ForeColor = Color.Gray
                 ' When the cutoff passes, the selection moves on to the next open draw. If none is
-                ' left, the session becomes 0 and this block no longer runs.
+                ' left, the session becomes 0 and the Else below checks again each tick, so the
+                ' next day's draws open.
                 UpdateSessionButtons()
             End If
+        Else
+            UpdateSessionButtons()
         End If
     End Sub
 
