@@ -10,7 +10,7 @@ Partial Public Class FrmGame_Pick3
         LbPhone.Text = ContactPhone_Pick3
         Lbresulttm.Text = resulttm_Pick3
         ' The jpg is checked after the png, so it wins when both files exist.
-        If System.IO.File.Exists("Images/background.png") Then Me.BackgroundImage = System.Drawing.Bitmap.FromFile("Images/background.png")
+        If System.IO.File.Exists("Images/background.png") AndAlso Not System.IO.File.Exists("Images/background.jpg") Then Me.BackgroundImage = System.Drawing.Bitmap.FromFile("Images/background.png")
         If System.IO.File.Exists("Images/background.jpg") Then Me.BackgroundImage = System.Drawing.Bitmap.FromFile("Images/background.jpg")
 
         ' Outside debug mode the window stays on top and the debug button is hidden.
@@ -189,10 +189,12 @@ Partial Public Class FrmGame_Pick3
         ' stops the sale.
         If DigitsAndBetList = "" Then
             MsgBox("Please place your Bet.", vbExclamation)
+            Prp_UpdateBalanceInfo = True
 
         Else
             If DigitsAndBetListForAPI Is Nothing Then
                 MsgBox("Please place your Bet.", vbExclamation)
+                Prp_UpdateBalanceInfo = True
             Else
 
                 ' Draw ids count five-minute slots that end at 23:59 today, and the last slot is
