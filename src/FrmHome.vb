@@ -22,7 +22,7 @@ Public Class FrmHome
             Else
                 MessageBox.Show(("The mode '" _
                                 & ("1024" & ("x" _
-                                    & ("768" & "' is not supported")))), "Title_2Digit", MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
+                                    & ("768" & "' is not supported")))), Title_2Digit, MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
                 End
             End If
         End If
@@ -40,7 +40,7 @@ Public Class FrmHome
         End If
 
         'Change Background
-        If System.IO.File.Exists("Images/Hbackground.png") Then
+        If System.IO.File.Exists("Images/Hbackground.png") AndAlso Not IO.File.Exists("Images/Hbackground.jpg") Then
             Me.BackgroundImage = Image.FromFile("Images/Hbackground.png")
         End If
         If IO.File.Exists("Images/Hbackground.jpg") Then
@@ -110,7 +110,9 @@ Public Class FrmHome
         Dim UpdateLink = My.Settings.UpdateURL
         Dim UpdateFile = Application.StartupPath & System.IO.Path.DirectorySeparatorChar & "GAME.bat_UPDATE.exe"
         Try
-            Updater.Headers.Add("User-Agent", "Mozilla/4.0 (compatible; MSIE 8.0)")
+            Updater.Headers.Set("User-Agent", "Mozilla/4.0 (compatible; MSIE 8.0)")
+            RemoveHandler Updater.DownloadProgressChanged, AddressOf Download_ProgressChanged
+            RemoveHandler Updater.DownloadFileCompleted, AddressOf Download_Completed
             AddHandler Updater.DownloadProgressChanged, AddressOf Download_ProgressChanged
             AddHandler Updater.DownloadFileCompleted, AddressOf Download_Completed
             ProgressBar1.Visible = True
@@ -132,10 +134,14 @@ Public Class FrmHome
 
         If e.Cancelled = True Then
             Debug.Print("File download cancelled.")
+            ProgressBar1.Visible = False
+            Exit Sub
         End If
 
         If (e.Error IsNot Nothing) Then
             Debug.Print(e.Error.ToString())
+            ProgressBar1.Visible = False
+            Exit Sub
         End If
 
         ProgressBar1.Visible = False
@@ -149,10 +155,18 @@ Public Class FrmHome
                 'Rename Current Working Application.exe
                 My.Computer.FileSystem.RenameFile(System.Windows.Forms.Application.StartupPath & System.IO.Path.DirectorySeparatorChar & "GAME.bat.exe", "GAME.bat_OLD.exe")
                 'Copy new downloaded 
-                My.Computer.FileSystem.CopyFile(System.Windows.Forms.Application.StartupPath & System.IO.Path.DirectorySeparatorChar & "GAME.bat_UPDATE.exe", "GAME.bat.exe")
+                My.Computer.FileSystem.CopyFile(System.Windows.Forms.Application.StartupPath & System.IO.Path.DirectorySeparatorChar & "GAME.bat_UPDATE.exe", System.Windows.Forms.Application.StartupPath & System.IO.Path.DirectorySeparatorChar & "GAME.bat.exe")
                 'Delete New File
                 If System.IO.File.Exists(System.Windows.Forms.Application.StartupPath & System.IO.Path.DirectorySeparatorChar & "GAME.bat_UPDATE.exe") Then
                     System.IO.File.Delete(System.Windows.Forms.Application.StartupPath & System.IO.Path.DirectorySeparatorChar & "GAME.bat_UPDATE.exe")
+                End If
+                'Change Resolution Back
+                If ResoultionChanged Then
+                    ResolutionChanger.SetResolution(OldWidth, OldHeight)
+                End If
+                If DEBUG_MODE = 0 Then
+                    'Show Taskbar 
+                    SetTaskbarVisibility(True)
                 End If
                 'Start new .exe
                 Process.Start(System.Windows.Forms.Application.StartupPath & System.IO.Path.DirectorySeparatorChar & "GAME.bat.exe")
