@@ -9,7 +9,7 @@ Public Class FrmLogin
             PbLogo.Load()
         End If
 
-        If File.Exists("Images/Hbackground.png") Then ' Load Project BackgroundImage
+        If File.Exists("Images/Hbackground.png") AndAlso Not File.Exists("Images/Hbackground.jpg") Then ' Load Project BackgroundImage
             Me.BackgroundImage = Image.FromFile("Images/Hbackground.png")
         End If
         ' Checked after the PNG, so when both files exist the JPG background wins.
