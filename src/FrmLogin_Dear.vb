@@ -38,9 +38,10 @@ Public Class FrmLogin_Dear
     End Sub
 
     Private Sub FrmLogin_Dear_Paint(sender As Object, e As PaintEventArgs) Handles MyBase.Paint
-        Dim pen As New Pen(Color.FromArgb(80, 50, 160), 2)
-        ' The form has no border of its own, so one is drawn here.
-        e.Graphics.DrawRectangle(pen, 1, 1, Me.Width - 2, Me.Height - 2)
+        Using pen As New Pen(Color.FromArgb(80, 50, 160), 2)
+            ' The form has no border of its own, so one is drawn here.
+            e.Graphics.DrawRectangle(pen, 1, 1, Me.Width - 2, Me.Height - 2)
+        End Using
     End Sub
 
     Private Sub ShowReturningMode()
@@ -134,7 +135,7 @@ Public Class FrmLogin_Dear
     End Sub
 
     Private Sub TbPassword_KeyDown(sender As Object, e As KeyEventArgs) Handles TbPassword.KeyDown
-        If e.KeyCode = Keys.Enter Then DoLogin()
+        If e.KeyCode = Keys.Enter AndAlso BtnLogin.Enabled Then DoLogin()
     End Sub
 
     Private Sub TbPassword_KeyPress(sender As Object, e As KeyPressEventArgs) Handles TbPassword.KeyPress
@@ -148,8 +149,8 @@ Public Class FrmLogin_Dear
     End Sub
 
     Private Sub FrmLogin_Dear_KeyDown(sender As Object, e As KeyEventArgs) Handles MyBase.KeyDown
-        If e.KeyCode = Keys.Escape Then
-            ' KeyPreview is on, so Escape cancels from any focused control.
+        If e.KeyCode = Keys.Escape AndAlso BtnCancel.Enabled Then
+            ' KeyPreview is on, so Escape cancels from any focused control, but not during a sign-in.
             BtnCancel_Click(sender, e)
         End If
     End Sub
