@@ -35,7 +35,11 @@ Public Class FrmResultAnim_120Digits
         Do While AnimationTime < 15000
             ' Controls may only be touched on the UI thread, so each frame is posted there from
             ' the worker thread.
-            Me.BeginInvoke(New ShowResultAnimationDelegate(AddressOf ShowResultAnimation), New Object() {DrawNumber, DrawTime, DrawBonus})
+            Try
+                Me.BeginInvoke(New ShowResultAnimationDelegate(AddressOf ShowResultAnimation), New Object() {DrawNumber, DrawTime, DrawBonus})
+            Catch ex As InvalidOperationException
+                Exit Do
+            End Try
             AnimationTime += 100
             Thread.Sleep(100)
         Loop
@@ -67,11 +71,12 @@ Public Class FrmResultAnim_120Digits
             LbDrawNum.ForeColor = Color.Red
             PbDrawColor.BackColor = Color.Red
         End If
-        LbDrawBonus.Text = CInt(Math.Ceiling(Rnd() * 9)) + 1
+        LbDrawBonus.Text = CInt(Math.Floor(Rnd() * 9)) + 1
         Refresh()
 
         If AnimationTime >= 9500 Then
             LbDrawNum.Text = DrawNumber.ToString("D2")
+            LbDrawNum.ForeColor = DrawColor
 
             LbDrawBonus.Text = DrawBonus.ToString()
             PbDrawColor.BackColor = DrawColor
