@@ -38,8 +38,12 @@ Public Class FrmResultAnim_2Digit
         While AnimationTime < 15000
             ' Controls belong to the UI thread, so each tick is posted there, and BeginInvoke
             ' returns without waiting.
-            Me.BeginInvoke(New ShowResultAnimationDelegate(AddressOf ShowResultAnimation), _
-                       New Object() {DrawNumber, DoubleResult, ThirdResult, FourthResult, DrawTime, DrawBonus})
+            Try
+                Me.BeginInvoke(New ShowResultAnimationDelegate(AddressOf ShowResultAnimation), _
+                           New Object() {DrawNumber, DoubleResult, ThirdResult, FourthResult, DrawTime, DrawBonus})
+            Catch ex As InvalidOperationException
+                Exit While
+            End Try
             AnimationTime += 100
             Thread.Sleep(100)
         End While
@@ -64,16 +68,16 @@ Public Class FrmResultAnim_2Digit
             LbDrawBonus.Text = 0
         End If
 
-        LbDrawNum.Text = (CInt(Math.Ceiling(Rnd() * 99)) + 1).ToString("D2")
+        LbDrawNum.Text = CInt(Math.Floor(Rnd() * 100)).ToString("D2")
 
-        LbDrawDoubleResult.Text = (CInt(Math.Ceiling(Rnd() * 99)) + 1).ToString("D2")
+        LbDrawDoubleResult.Text = CInt(Math.Floor(Rnd() * 100)).ToString("D2")
 
 
-        LbDrawThirdResult.Text = (CInt(Math.Ceiling(Rnd() * 99)) + 1).ToString("D2")
+        LbDrawThirdResult.Text = CInt(Math.Floor(Rnd() * 100)).ToString("D2")
 
-        LbDrawFourthResult.Text = (CInt(Math.Ceiling(Rnd() * 99)) + 1).ToString("D2")
+        LbDrawFourthResult.Text = CInt(Math.Floor(Rnd() * 100)).ToString("D2")
 
-        LbDrawBonus.Text = CInt(Math.Ceiling(Rnd() * 9)) + 1
+        LbDrawBonus.Text = CInt(Math.Floor(Rnd() * 9)) + 1
         Me.Refresh()
 
         ' After 95 ticks, about 9.5 seconds, the real values replace the random ones.
