@@ -42,7 +42,11 @@ Public Class FrmResultAnim_Dice
     Private Sub ProcessShowResultAnimation()
         While AnimationTime < 9000
             ' Controls may only be touched on the UI thread, so each frame is marshalled there.
-            Me.BeginInvoke(New ShowResultAnimationDelegate(AddressOf ShowResultAnimation), DrawNumber, DrawTime, DrawBonus)
+            Try
+                Me.BeginInvoke(New ShowResultAnimationDelegate(AddressOf ShowResultAnimation), DrawNumber, DrawTime, DrawBonus)
+            Catch ex As InvalidOperationException
+                Exit While
+            End Try
             AnimationTime += 100
             Thread.Sleep(100) 'wait 100 milliseconds
         End While
@@ -56,11 +60,11 @@ Public Class FrmResultAnim_Dice
         If Val(LbDrawNum.Text) >= 99 Then LbDrawNum.Text = "00"
         If Val(LbDrawBonus.Text) >= 9 Then LbDrawBonus.Text = CStr(0)
 
-        ' Rnd() is in [0, 1), so this gives 1 to 100; the bonus below gives 1 to 10.
-        Dim RndNum As Int16 = CInt(Math.Ceiling(Rnd() * 99)) + 1
+        ' Rnd() is in [0, 1), so this gives 0 to 99; the bonus below gives 1 to 9.
+        Dim RndNum As Int16 = CInt(Math.Floor(Rnd() * 100))
         LbDrawNum.Text = RndNum.ToString("D2")
 
-        Dim RndBonus As Int16 = CInt(Math.Ceiling(Rnd() * 9)) + 1
+        Dim RndBonus As Int16 = CInt(Math.Floor(Rnd() * 9)) + 1
         LbDrawBonus.Text = CStr(RndBonus)
 
         Me.Refresh()
@@ -145,8 +149,11 @@ Public Class FrmResultAnim_Dice
     Private Sub Timer3_Tick(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Timer3.Tick
         If AnimationTimeForTimer >= 1 Then
             ' Each tick rotates the current image one more degree, so the turn accumulates.
-            CatImg = New Bitmap(PictureBox2.Image)
+            Dim OldImg As Image = PictureBox2.Image
+            If CatImg IsNot Nothing Then CatImg.Dispose()
+            CatImg = New Bitmap(OldImg)
             PictureBox2.Image = RotateImage(CatImg, 1)
+            OldImg.Dispose()
         End If
     End Sub
 End Class
