@@ -40,7 +40,11 @@ Public Class FrmResultAnim_120Cards
     Private Sub ProcessShowResultAnimation()
         While AnimationTime < 15000
             ' BeginInvoke runs each frame on the UI thread that owns the controls.
-            BeginInvoke(New ShowResultAnimationDelegate(AddressOf ShowResultAnimation), DrawNumber, DrawCard, DrawTime, DrawBonus)
+            Try
+                BeginInvoke(New ShowResultAnimationDelegate(AddressOf ShowResultAnimation), DrawNumber, DrawCard, DrawTime, DrawBonus)
+            Catch ex As InvalidOperationException
+                Exit While
+            End Try
             AnimationTime += 100
             Thread.Sleep(100)
         End While
@@ -64,8 +68,8 @@ Public Class FrmResultAnim_120Cards
             LbDrawBonus.Text = 0
         End If
 
-        ' Rnd is in [0,1), so this gives 1 to 100, padded to at least two digits.
-        LbDrawNum.Text = (CInt(Math.Ceiling(Rnd() * 99)) + 1).ToString("D2")
+        ' Rnd is in [0,1), so this gives 0 to 99, padded to two digits.
+        LbDrawNum.Text = CInt(Math.Floor(Rnd() * 100)).ToString("D2")
         Dim IndexRandomCard As Integer = CInt(Math.Floor(Rnd() * 4))
 
         ' A redraw is forced until the suit differs from the previous frame, so the picture
@@ -78,7 +82,7 @@ Public Class FrmResultAnim_120Cards
 
         RandomCard = IndexRandomCard
 
-        LbDrawBonus.Text = CInt(Math.Ceiling(Rnd() * 9)) + 1
+        LbDrawBonus.Text = CInt(Math.Floor(Rnd() * 9)) + 1
 
         Refresh()
 
