@@ -27,7 +27,11 @@ Public Class FrmResultAnim_Pick3
     Private Sub ProcessShowResultAnimation()
         Do While AnimationTime < 15000
             ' Each frame is posted to the UI thread from the worker thread.
-            Me.BeginInvoke(New ShowResultAnimationDelegate(AddressOf ShowResultAnimation), New Object() {DrawNumber, DrawTime, DrawBonus})
+            Try
+                Me.BeginInvoke(New ShowResultAnimationDelegate(AddressOf ShowResultAnimation), New Object() {DrawNumber, DrawTime, DrawBonus})
+            Catch ex As InvalidOperationException
+                Exit Do
+            End Try
             AnimationTime += 100
             Threading.Thread.Sleep(100)
         Loop
@@ -46,7 +50,7 @@ Public Class FrmResultAnim_Pick3
         ' DrawColor.
         LbDrawNum.ForeColor = If(Val(LbDrawNum.Text) Mod 2 = 0, Color.Black, Color.Red)
         PbDrawColor.BackColor = LbDrawNum.ForeColor
-        LbDrawBonus.Text = CInt(Math.Ceiling(Rnd() * 9)) + 1
+        LbDrawBonus.Text = CInt(Math.Floor(Rnd() * 9)) + 1
         Refresh()
 
         If AnimationTime >= 9500 Then
