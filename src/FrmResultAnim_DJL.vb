@@ -23,7 +23,11 @@ Public Class FrmResultAnim_DJL
     Private Sub ProcessShowResultAnimation()
         Do While AnimationTime < 15000
             ' Each frame is posted to the UI thread from this worker thread.
-            Me.BeginInvoke(New ShowResultAnimationDelegate(AddressOf ShowResultAnimation), New Object() {DrawNumber, DrawBonus})
+            Try
+                Me.BeginInvoke(New ShowResultAnimationDelegate(AddressOf ShowResultAnimation), New Object() {DrawNumber, DrawBonus})
+            Catch ex As InvalidOperationException
+                Exit Sub
+            End Try
             AnimationTime += 100
             Threading.Thread.Sleep(100)
         Loop
