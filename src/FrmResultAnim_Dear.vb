@@ -25,7 +25,11 @@ Public Class FrmResultAnim_Dear
         ' Worker loop of 150 ticks, 100 ms apart, each posting one frame to the UI thread. Frames
         ' before 9500 ms show random digits; the first at or after it shows the draw.
         While AnimationTime < 15000
-            BeginInvoke(New ShowResultAnimationDelegate(AddressOf ShowResultAnimation), DrawDigits, DrawTime)
+            Try
+                BeginInvoke(New ShowResultAnimationDelegate(AddressOf ShowResultAnimation), DrawDigits, DrawTime)
+            Catch ex As InvalidOperationException
+                Exit While
+            End Try
             AnimationTime += 100
             Sleep(100)
         End While
