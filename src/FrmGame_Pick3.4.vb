@@ -298,7 +298,7 @@ Partial Public Class FrmGame_Pick3
         ThdScan.Start()
     End Sub
     Private Sub StartProcessCurrentTime()
-        Prp_StopNextDrawLeftTime = False
+        Prp_StopCurrentTime = False
         Dim ThdScan As New System.Threading.Thread(AddressOf ProcessCurrentTime)
         ThdScan.Start()
     End Sub
@@ -363,9 +363,9 @@ Partial Public Class FrmGame_Pick3
                             If (ResultLists(resIndex).color <> Nothing) Then
                                 TxtBox.ForeColor = Color.FromName(ResultLists(resIndex).color)
                             Else
-                                ' This name equals ControlName, so the same box is found: with no
-                                ' color given, each call flips its color between black and red.
-                                Dim ControlRedName As Object = "TbResult" & (ResultCount + 1).ToString
+                                ' With no color given, the box takes the other color of the box
+                                ' before it, black or red.
+                                Dim ControlRedName As Object = "TbResult" & ResultCount.ToString
                                 Dim Ctrls3 As Control() = Me.PnlResultPanel.Controls.Find(ControlRedName, False)
 
                                 If Ctrls3 IsNot Nothing Then
@@ -399,7 +399,7 @@ Partial Public Class FrmGame_Pick3
                         Dim Lb As Label = CType(Ctrls(0), Label)
                         ' The bonus shows only when datax is non-empty and nonzero; otherwise the
                         ' label is hidden and reset to 0.
-                        If ResultLists(resIndex).datax <> "" And ResultLists(resIndex).datax <> 0 Then
+                        If ResultLists(resIndex).datax <> "" AndAlso ResultLists(resIndex).datax <> 0 Then
                             Lb.Text = ResultLists(resIndex).datax
                             Lb.Visible = True
                         Else
