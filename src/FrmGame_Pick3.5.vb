@@ -688,6 +688,7 @@ Partial Public Class FrmGame_Pick3
             FrmGame_Dear.Enabled = True
             Me.Hide()
         End If
+        frmLogin.Dispose()
     End Sub
 
     ''' <summary>
