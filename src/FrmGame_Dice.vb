@@ -468,7 +468,7 @@ Public Class FrmGame_Dice
     End Sub
 
     Private Sub StartProcessCurrentTime()
-        Prp_StopNextDrawLeftTime = False
+        Prp_StopCurrentTime = False
         Dim Thrd As New Thread(AddressOf ProcessCurrentTime)
         Thrd.Start()
     End Sub
@@ -842,6 +842,7 @@ Public Class FrmGame_Dice
             FrmGame_Dear.Enabled = True
             Me.Hide()
         End If
+        Login.Dispose()
     End Sub
 #End Region
 
