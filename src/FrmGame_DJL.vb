@@ -36,11 +36,10 @@ Public Class FrmGame_DJL
         Dim Time As DateTime = DateTime.Now
 
         Me.Text = Title_DJL
-        If IO.File.Exists("Images/Jlogo.png") Then PbLogo.ImageLocation = "Images/Jlogo.png"
-        PbLogo.Load()
+        If IO.File.Exists("Images/Jlogo.png") Then PbLogo.ImageLocation = "Images/Jlogo.png" : PbLogo.Load()
         LbPhone.Text = ContactPhone_DJL
 
-        If IO.File.Exists("Images/background.png") Then
+        If IO.File.Exists("Images/background.png") AndAlso Not IO.File.Exists("Images/background.jpg") Then
             Me.BackgroundImage = Image.FromFile("Images/background.png")
         End If
 
@@ -1072,6 +1071,7 @@ Public Class FrmGame_DJL
             FrmGame_Dear.Enabled = True
             Me.Hide()
         End If
+        frm.Dispose()
     End Sub
 
     Private Sub Btn1PM_Click(sender As Object, e As EventArgs) Handles Btn1PM.Click
