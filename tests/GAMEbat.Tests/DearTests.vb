@@ -207,6 +207,9 @@ Public Class DearTests
                      G.TbDigits_R1.Text = "1234"
                  End Sub)
             Assert.Contains("Please complete at least one row", Buy(G))
+            ' Five characters pasted in, one of them not a digit, are no complete row either.
+            OnUI(Sub() G.TbDigits_R1.Text = "12a45")
+            Assert.Contains("Please complete at least one row", Buy(G))
             OnUI(Sub()
                      G.TbDigits_R1.Text = "12345"
                      G.TbDigits_R3.Text = "12345"

@@ -251,6 +251,18 @@ Public Class TwoDigitTests
             Assert.Equal(Before, Balance)
             Assert.Equal(Sold, Stand.Tickets.Count)
             Assert.Equal("501", OnUI(Function() F.Tb50.Text))
+            ' A buy refused over the cap takes back what it counted for lower numbers: 500 of 10
+            ' alone still fits under the cap and reaches the server.
+            PostUI(Sub()
+                       Type(F.Tb10, "500")
+                       F.BtnPrint.PerformClick()
+                   End Sub)
+            Assert.Contains("Max over", Answer("OK"))
+            PostUI(Sub()
+                       F.Tb50.Text = ""
+                       F.BtnPrint.PerformClick()
+                   End Sub)
+            Assert.Contains("Insufficient balance", Answer("OK"))
         Finally
             Shut(F)
         End Try
@@ -329,10 +341,14 @@ Public Class TwoDigitTests
     Public Sub DearAsksForItsOwnLoginAndTheScreenStaysWhenItIsClosed()
         Dim F As FrmGame_2Digit = Open()
         Try
-            PostUI(Sub() F.BtnStart_Dear.PerformClick())
-            Assert.True(WaitFor(Function() Application.OpenForms.OfType(Of FrmLogin_Dear).Any(Function(d) d.Visible)))
-            OnUI(Sub() Application.OpenForms.OfType(Of FrmLogin_Dear).First.Close())
-            Assert.True(WaitFor(Function() F.Visible And F.Enabled And Not Application.OpenForms.OfType(Of FrmLogin_Dear).Any))
+            ' The Logo button leads to Dear too, through the same login.
+            For Each B As Button In {F.BtnStart_Dear, F.BtnLogoDownload}
+                PostUI(Sub() B.PerformClick())
+                Assert.True(WaitFor(Function() Application.OpenForms.OfType(Of FrmLogin_Dear).Any(Function(d) d.Visible)))
+                OnUI(Sub() Application.OpenForms.OfType(Of FrmLogin_Dear).First.Close())
+                Assert.True(WaitFor(Function() F.Visible And F.Enabled And Not Application.OpenForms.OfType(Of FrmLogin_Dear).Any))
+                Assert.False(OnUI(Function() Application.OpenForms.OfType(Of FrmGame_Dear).Any))
+            Next
         Finally
             Shut(F)
         End Try
