@@ -49,7 +49,7 @@ Partial Class FrmGame_2Digit
     Friend WithEvents LbFourthResult_40 As Label
     Friend WithEvents LbThirdResult_56 As Label
     Friend WithEvents LbFourthResult_54 As Label
-    Friend WithEvents Label83LbThirdResult_50 As Label
+    Friend WithEvents LbThirdResult_50 As Label
     Friend WithEvents LbThirdResult_54 As Label
     Friend WithEvents LbFourthResult_43 As Label
     Friend WithEvents LbFourthResult_52 As Label

@@ -92,7 +92,7 @@ Partial Public Class FrmGame_2Digit
             AddControl(PnlResultPanel, New Label With {.Font = Small, .Location = New Point(X, Y - 18), .Size = New Size(64, 16), .Visible = False}, "LbResultTime" & k)
             AddControl(PnlResultPanel, New TextBox With {.Font = Bold, .ReadOnly = True, .BackColor = Color.White, .TextAlign = HorizontalAlignment.Center, .Location = New Point(X, Y), .Size = New Size(40, 24)}, "TbResult" & k)
             AddControl(PnlResultPanel, New Label With {.Image = My.Resources.game_bonus, .Font = Small, .TextAlign = ContentAlignment.MiddleCenter, .Location = New Point(X + 43, Y + 2), .Size = New Size(20, 20), .Visible = False}, "LbBonus" & k)
-            AddControl(PnlResultPanel, New Label With {.Font = Small, .Location = New Point(X, Y + 26), .Size = New Size(30, 14), .Visible = False}, "LbThirdResult_" & k, If(k = 50, "Label83LbThirdResult_50", Nothing))
+            AddControl(PnlResultPanel, New Label With {.Font = Small, .Location = New Point(X, Y + 26), .Size = New Size(30, 14), .Visible = False}, "LbThirdResult_" & k)
             AddControl(PnlResultPanel, New Label With {.Font = Small, .Location = New Point(X + 32, Y + 26), .Size = New Size(30, 14), .Visible = False}, "LbFourthResult_" & k)
         Next
         Me.PnlResultPanel.ResumeLayout(False)
@@ -123,12 +123,12 @@ Partial Public Class FrmGame_2Digit
     End Sub
 
     ''' <summary>
-    ''' Names Ctl, puts it in Parent and sets it into its WithEvents field (Field, else Name), which
+    ''' Names Ctl, puts it in Parent and sets it into its WithEvents field of the same name, which
     ''' wires the field's Handles clauses.
     ''' </summary>
-    Private Sub AddControl(ByVal Parent As Control, ByVal Ctl As Control, ByVal Name As String, Optional ByVal Field As String = Nothing)
+    Private Sub AddControl(ByVal Parent As Control, ByVal Ctl As Control, ByVal Name As String)
         Ctl.Name = Name
         Parent.Controls.Add(Ctl)
-        GetType(FrmGame_2Digit).GetProperty(If(Field, Name), System.Reflection.BindingFlags.Instance Or System.Reflection.BindingFlags.NonPublic Or System.Reflection.BindingFlags.Public).SetValue(Me, Ctl)
+        GetType(FrmGame_2Digit).GetProperty(Name, System.Reflection.BindingFlags.Instance Or System.Reflection.BindingFlags.NonPublic Or System.Reflection.BindingFlags.Public).SetValue(Me, Ctl)
     End Sub
 End Class
