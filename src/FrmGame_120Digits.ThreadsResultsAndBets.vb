@@ -227,7 +227,7 @@ Partial Public Class FrmGame_120Digits
                             Else
                                 Dim FoundedControl2 As Control()
                                 Dim Tb2 As TextBox
-                                Dim Name2 As Object = "TbResult" & (ResultIndex).ToString
+                                Dim Name2 As Object = "TbResult" & ResultIndex.ToString
 
                                 FoundedControl2 = PnlResultPanel.Controls.Find(Name2, False)
 

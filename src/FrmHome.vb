@@ -132,19 +132,17 @@ Public Class FrmHome
 
     Public Sub Download_Completed(ByVal sender As Object, ByVal e As System.ComponentModel.AsyncCompletedEventArgs)
 
+        ProgressBar1.Visible = False
+
         If e.Cancelled = True Then
             Debug.Print("File download cancelled.")
-            ProgressBar1.Visible = False
             Exit Sub
         End If
 
         If (e.Error IsNot Nothing) Then
             Debug.Print(e.Error.ToString())
-            ProgressBar1.Visible = False
             Exit Sub
         End If
-
-        ProgressBar1.Visible = False
 
         If System.IO.File.Exists(System.Windows.Forms.Application.StartupPath & System.IO.Path.DirectorySeparatorChar & "GAME.bat_UPDATE.exe") Then
             Dim File = New FileInfo(System.Windows.Forms.Application.StartupPath & System.IO.Path.DirectorySeparatorChar & "GAME.bat_UPDATE.exe")
