@@ -40,11 +40,7 @@ Public Class FrmResultAnim_120Cards
     Private Sub ProcessShowResultAnimation()
         While AnimationTime < 15000
             ' BeginInvoke runs each frame on the UI thread that owns the controls.
-            Try
-                BeginInvoke(New ShowResultAnimationDelegate(AddressOf ShowResultAnimation), DrawNumber, DrawCard, DrawTime, DrawBonus)
-            Catch ex As InvalidOperationException
-                Exit While
-            End Try
+            If Not PostFrame(Me, New ShowResultAnimationDelegate(AddressOf ShowResultAnimation), DrawNumber, DrawCard, DrawTime, DrawBonus) Then Exit While
             AnimationTime += 100
             Thread.Sleep(100)
         End While

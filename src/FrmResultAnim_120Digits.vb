@@ -35,11 +35,7 @@ Public Class FrmResultAnim_120Digits
         Do While AnimationTime < 15000
             ' Controls may only be touched on the UI thread, so each frame is posted there from
             ' the worker thread.
-            Try
-                Me.BeginInvoke(New ShowResultAnimationDelegate(AddressOf ShowResultAnimation), New Object() {DrawNumber, DrawTime, DrawBonus})
-            Catch ex As InvalidOperationException
-                Exit Do
-            End Try
+            If Not PostFrame(Me, New ShowResultAnimationDelegate(AddressOf ShowResultAnimation), New Object() {DrawNumber, DrawTime, DrawBonus}) Then Exit Do
             AnimationTime += 100
             Thread.Sleep(100)
         Loop

@@ -38,12 +38,7 @@ Public Class FrmResultAnim_2Digit
         While AnimationTime < 15000
             ' Controls belong to the UI thread, so each tick is posted there, and BeginInvoke
             ' returns without waiting.
-            Try
-                Me.BeginInvoke(New ShowResultAnimationDelegate(AddressOf ShowResultAnimation), _
-                           New Object() {DrawNumber, DoubleResult, ThirdResult, FourthResult, DrawTime, DrawBonus})
-            Catch ex As InvalidOperationException
-                Exit While
-            End Try
+            If Not PostFrame(Me, New ShowResultAnimationDelegate(AddressOf ShowResultAnimation), New Object() {DrawNumber, DoubleResult, ThirdResult, FourthResult, DrawTime, DrawBonus}) Then Exit While
             AnimationTime += 100
             Thread.Sleep(100)
         End While

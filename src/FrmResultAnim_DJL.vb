@@ -23,11 +23,7 @@ Public Class FrmResultAnim_DJL
     Private Sub ProcessShowResultAnimation()
         Do While AnimationTime < 15000
             ' Each frame is posted to the UI thread from this worker thread.
-            Try
-                Me.BeginInvoke(New ShowResultAnimationDelegate(AddressOf ShowResultAnimation), New Object() {DrawNumber, DrawBonus})
-            Catch ex As InvalidOperationException
-                Exit Sub
-            End Try
+            If Not PostFrame(Me, New ShowResultAnimationDelegate(AddressOf ShowResultAnimation), New Object() {DrawNumber, DrawBonus}) Then Exit Sub
             AnimationTime += 100
             Threading.Thread.Sleep(100)
         Loop

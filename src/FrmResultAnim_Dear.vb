@@ -25,11 +25,7 @@ Public Class FrmResultAnim_Dear
         ' Worker loop of 150 ticks, 100 ms apart, each posting one frame to the UI thread. Frames
         ' before 9500 ms show random digits; the first at or after it shows the draw.
         While AnimationTime < 15000
-            Try
-                BeginInvoke(New ShowResultAnimationDelegate(AddressOf ShowResultAnimation), DrawDigits, DrawTime)
-            Catch ex As InvalidOperationException
-                Exit While
-            End Try
+            If Not PostFrame(Me, New ShowResultAnimationDelegate(AddressOf ShowResultAnimation), DrawDigits, DrawTime) Then Exit While
             AnimationTime += 100
             Sleep(100)
         End While

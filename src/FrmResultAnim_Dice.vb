@@ -42,11 +42,7 @@ Public Class FrmResultAnim_Dice
     Private Sub ProcessShowResultAnimation()
         While AnimationTime < 9000
             ' Controls may only be touched on the UI thread, so each frame is marshalled there.
-            Try
-                Me.BeginInvoke(New ShowResultAnimationDelegate(AddressOf ShowResultAnimation), DrawNumber, DrawTime, DrawBonus)
-            Catch ex As InvalidOperationException
-                Exit While
-            End Try
+            If Not PostFrame(Me, New ShowResultAnimationDelegate(AddressOf ShowResultAnimation), DrawNumber, DrawTime, DrawBonus) Then Exit While
             AnimationTime += 100
             Thread.Sleep(100) 'wait 100 milliseconds
         End While

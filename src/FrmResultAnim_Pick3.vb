@@ -27,11 +27,7 @@ Public Class FrmResultAnim_Pick3
     Private Sub ProcessShowResultAnimation()
         Do While AnimationTime < 15000
             ' Each frame is posted to the UI thread from the worker thread.
-            Try
-                Me.BeginInvoke(New ShowResultAnimationDelegate(AddressOf ShowResultAnimation), New Object() {DrawNumber, DrawTime, DrawBonus})
-            Catch ex As InvalidOperationException
-                Exit Do
-            End Try
+            If Not PostFrame(Me, New ShowResultAnimationDelegate(AddressOf ShowResultAnimation), New Object() {DrawNumber, DrawTime, DrawBonus}) Then Exit Do
             AnimationTime += 100
             Threading.Thread.Sleep(100)
         Loop

@@ -81,4 +81,17 @@ Module ModHelpers
     Public Sub ScrollToMiddle(ByVal Container As ScrollableControl, ByVal Target As Control)
         If Target IsNot Nothing Then Container.AutoScrollPosition = New Point(0, Target.Top - Container.ClientSize.Height \ 2)
     End Sub
+
+    ''' <summary>
+    ''' Posts an animation frame to Owner's UI thread; False once the form has been closed, when
+    ''' BeginInvoke throws, so the animation thread can stop.
+    ''' </summary>
+    Public Function PostFrame(ByVal Owner As Control, ByVal Frame As [Delegate], ByVal ParamArray Args() As Object) As Boolean
+        Try
+            Owner.BeginInvoke(Frame, Args)
+            Return True
+        Catch ex As InvalidOperationException
+            Return False
+        End Try
+    End Function
 End Module
