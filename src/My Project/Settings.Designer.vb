@@ -34,7 +34,7 @@ Namespace My
         End Property
 
         <Global.System.Configuration.ApplicationScopedSettingAttribute(),
-         Global.System.Configuration.DefaultSettingValueAttribute("http://updates.example/update/game.bat/GAME.bat.exe")>
+         Global.System.Configuration.DefaultSettingValueAttribute("https://updates.example/update/game.bat/GAME.bat.exe")>
         Public ReadOnly Property UpdateURL() As String
             Get
                 Return CType(Me("UpdateURL"), String)
