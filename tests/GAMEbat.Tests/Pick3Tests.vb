@@ -181,6 +181,8 @@ Public Class Pick3Tests
         PostUI(Sub() F.BtnPrint.PerformClick())
         Assert.Contains("Buy has been failed, Insufficient balance", CloseMessageBox())
         Assert.Equal(3, Stand.Retailers("1001").Balance)
+        ' The sale clears the rows after its message closes, and then enables Print again.
+        Assert.True(WaitFor(Function() F.BtnPrint.Enabled))
         ' Nothing but a row without quantity is not sold either.
         FillRow(0, "123", "")
         PostUI(Sub() F.BtnPrint.PerformClick())
