@@ -263,6 +263,8 @@ Public Class Digits120Tests
             OnUI(Sub() F.BtnUpdateResult.PerformClick())
             OnUI(Sub() Assert.Equal("12", F.TbResult3.Text))
             OnUI(Sub() F.CkbNoAnimation.Checked = True)
+            ' The poller may have shown draw 3 before the box was ticked; that one closes first.
+            Assert.True(WaitFor(Function() Not Application.OpenForms.OfType(Of FrmResultAnim_120Digits).Any(), 25))
             Stand.Games("3") = New FixedDraws(4, "33", "Black")
             Assert.True(WaitFor(Function() F.TbResult4.Text = "33"))
             Threading.Thread.Sleep(500)
